@@ -10,8 +10,6 @@ Partial Public Class UC1
 	Inherits System.Windows.Forms.UserControl
 	Implements IModulePropAPI
 
-	Private Declare Function GetActiveWindow Lib "user32" () As Integer
-
 	Private Sub cmdSingleFolder_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSingleFolder.Click
 		On Error GoTo ErrHandler
 
@@ -253,7 +251,7 @@ ErrHandler:
 		iForm.ShowDialog()
 	End Sub
 
-	Private Sub UserControl_Show()
+	Private Sub UserControl_Show() Handles Me.Load
 		'Set global variable to true to stop setting IsDirty property
 		m_initializing = True
 		' nErrBreak records the last step reached; the message shows that step number, not a

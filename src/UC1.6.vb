@@ -91,12 +91,12 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub frmFilteringRules_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmFilteringRules_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmFilteringRules.MouseMove
         HandleMouseMove(frmFilteringRules.Name)
     End Sub
 
 
-    Private Sub frmWhereToSave_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmWhereToSave_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmWhereToSave.MouseMove
         HandleMouseMove(frmWhereToSave.Name)
     End Sub
 
@@ -110,7 +110,7 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub frameSaveOptions_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frameSaveOptions_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frameSaveOptions.MouseMove
         HandleMouseMove(frameSaveOptions.Name)
     End Sub
 
@@ -162,7 +162,7 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub cboExecuteOn_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub cboExecuteOn_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboExecuteOn.MouseMove
         Dim name = cboExecuteOn.Name
         HandleMouseMove(name)
     End Sub
@@ -212,11 +212,11 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub frmEmailSettings_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmEmailSettings_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmEmailSettings.MouseMove
         HandleMouseMove(frmEmailSettings.Name)
     End Sub
 
-    Private Sub cboEmailFormats1_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub cboEmailFormats1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboEmailFormats1.MouseMove
         Dim name = cboEmailFormats1.Name
         HandleMouseMove(name)
     End Sub
@@ -226,7 +226,7 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub cboEmailFormats2_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub cboEmailFormats2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboEmailFormats2.MouseMove
         Dim name = cboEmailFormats2.Name
         HandleMouseMove(name)
     End Sub
@@ -243,7 +243,7 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub frmAttachmentSettings_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmAttachmentSettings_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmAttachmentSettings.MouseMove
         HandleMouseMove(frmAttachmentSettings.Name)
     End Sub
 
@@ -262,7 +262,7 @@ Partial Public Class UC1
         HandleMouseMove(name)
     End Sub
 
-    Private Sub cboLinkLocation_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub cboLinkLocation_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboLinkLocation.MouseMove
         Dim name = cboLinkLocation.Name
         HandleMouseMove(name)
     End Sub
@@ -320,8 +320,8 @@ Partial Public Class UC1
         HandleMouseMove(optReadWriteStatusReadOnly.Name)
     End Sub
 
-    Private Sub optReadWriteStatusReadWrite_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles optReadWriteStatusDontChange.MouseMove
-        HandleMouseMove(optReadWriteStatusDontChange.Name)
+    Private Sub optReadWriteStatusReadWrite_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles optReadWriteStatusReadWrite.MouseMove
+        HandleMouseMove(optReadWriteStatusReadWrite.Name)
     End Sub
 
     Private Sub cmdProcessNow2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdProcessNow2.MouseMove

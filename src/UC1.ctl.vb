@@ -139,7 +139,7 @@ SetupHelpText_Error:
 
 #Region ""
 
-    Private Sub frmWhenToSave_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmWhenToSave_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmWhenToSave.MouseMove
         HandleMouseMove(Me.frmWhenToSave.Name)
     End Sub
 

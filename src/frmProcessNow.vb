@@ -218,6 +218,7 @@ ErrorHandler:
 
         l_intLastLineNo = 20
         l_intAutoRename = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "AutomaticRename", "1")
+        l_intReadWriteChange = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "ReadWrite", "0")
 
         WriteToLog("AttachmentSaveButton", "Save All Attachments: " & l_intSaveAll)
         WriteToLog("AttachmentSaveButton", "Post Pocessing (read, unread, delete): " & l_intPostProcess)

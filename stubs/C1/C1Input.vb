@@ -12,6 +12,17 @@ Namespace C1.Win.C1Input
         ' Kept only; the button draws as a plain Button.
         Public Property VisualStyleBaseStyle As VisualStyle
 
+        ' The Click handlers run before the form takes the button's DialogResult, as on Windows;
+        ' Mono's Button would close the form first.
+        Protected Overrides Sub OnClick(ByVal e As EventArgs)
+            Dim result As DialogResult = DialogResult
+            Dim form As Form = FindForm()
+            DialogResult = DialogResult.None
+            MyBase.OnClick(e)
+            DialogResult = result
+            If result <> DialogResult.None AndAlso form IsNot Nothing AndAlso form.Visible Then form.DialogResult = result
+        End Sub
+
         Private Sub BeginInit() Implements ComponentModel.ISupportInitialize.BeginInit
         End Sub
 

@@ -283,7 +283,7 @@ ErrorHandler:
                             ' separator at or after index 3 is at index 5, leaving
                             ' "\Inbox\Projects". With no later separator the path is kept whole.
                             If l_strFolderPath.StartsWith("\\") Then
-                                subFolderPathCount = l_strFolderPath.IndexOf(Path.DirectorySeparatorChar, 3)
+                                subFolderPathCount = l_strFolderPath.IndexOf("\"c, 3)
                                 If subFolderPathCount <> -1 Then
                                     l_strFolderPath = l_strFolderPath.Substring(subFolderPathCount)
                                 End If

@@ -300,7 +300,7 @@ ErrHandler:
         ' cancel is a Boolean. The 0 and 1 below convert to False and True under Option Strict
         ' Off.
         Dim cancel As Boolean = eventArgs.Cancel
-        Dim attachValue As Integer
+        Dim attachValue As Double
 
         'if we are checked, make sure the value entered is a valid
         'filesize
@@ -310,9 +310,9 @@ ErrHandler:
         If Not m_initializing Then
             If Trim(txtSaveByAttachmentSize.Text) <> "" Then
                 If IsNumeric(txtSaveByAttachmentSize.Text) Then
-                    ' IsNumeric accepts decimals, and CInt rounds them, e.g. "1.5" becomes 2 and
+                    ' IsNumeric accepts decimals, and they are rounded as CInt does, e.g. "1.5" becomes 2 and
                     ' "2.5" becomes 2.
-                    attachValue = CInt(txtSaveByAttachmentSize.Text)
+                    attachValue = Math.Round(CDbl(txtSaveByAttachmentSize.Text))
                     ' The bounds are exclusive, so 1 to 999999998 is accepted. For example, "0" is
                     ' rejected and "500" passes.
                     If attachValue > 0 And attachValue < 999999999 Then

@@ -151,6 +151,29 @@ Public Class Dialogs
         Return Sub(form) Find(Of Button)(form, caption).PerformClick()
     End Function
 
+    ' Answers a folder picker (the suite's or Outlook's): checks, or selects, the folders so named and presses OK.
+    Public Shared Function Pick(ByVal ParamArray names() As String) As Action(Of Form)
+        Return Sub(form)
+                   Dim tree As TreeView = Dialogs.Find(Of TreeView)(form, "tvwFolders")
+                   Dim nodes As New Stack(Of TreeNode)(tree.Nodes.Cast(Of TreeNode)())
+                   Do While nodes.Count > 0
+                       Dim node As TreeNode = nodes.Pop()
+                       If Array.IndexOf(names, node.Text) >= 0 Then
+                           If tree.CheckBoxes Then node.Checked = True Else tree.SelectedNode = node
+                       End If
+                       For Each child As TreeNode In node.Nodes
+                           nodes.Push(child)
+                       Next
+                   Loop
+                   Dialogs.Press("cmdOK")(form)
+               End Sub
+    End Function
+
+    ' A click on a control the user cannot reach (hidden by the designer).
+    Public Shared Sub RaiseClick(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+    End Sub
+
     Public Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal caption As String) As T
         For Each child As Control In parent.Controls
             If TypeOf child Is T AndAlso (child.Name = caption Or child.Text.Replace("&", "") = caption) Then Return DirectCast(child, T)

@@ -1,5 +1,4 @@
 ' The Utilities tools (Process Now, Undo Now, Update Now, Fix Now) started from the page, and the Attachment Save rules they rest on.
-Imports System.Reflection
 Imports AttachmentSave.AttachmentSaveShared.AttachmentSaveRoutines
 
 Public Class ToolTests
@@ -23,7 +22,7 @@ Public Class ToolTests
             If target.Visible Then
                 target.PerformClick()
             Else
-                GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
+                Dialogs.RaiseClick(target)
             End If
             Return d.Said
         End Using
@@ -43,23 +42,6 @@ Public Class ToolTests
                      End Sub)
     End Function
 
-    ' Answers a folder picker (the suite's or Outlook's): checks, or selects, the folders so named and presses OK.
-    Private Shared Function Pick(ByVal ParamArray names() As String) As Action(Of Form)
-        Return Sub(form)
-                   Dim tree As TreeView = Dialogs.Find(Of TreeView)(form, "tvwFolders")
-                   Dim nodes As New Stack(Of TreeNode)(tree.Nodes.Cast(Of TreeNode)())
-                   Do While nodes.Count > 0
-                       Dim node As TreeNode = nodes.Pop()
-                       If Array.IndexOf(names, node.Text) >= 0 Then
-                           If tree.CheckBoxes Then node.Checked = True Else tree.SelectedNode = node
-                       End If
-                       For Each child As TreeNode In node.Nodes
-                           nodes.Push(child)
-                       Next
-                   Loop
-                   Dialogs.Press("cmdOK")(form)
-               End Sub
-    End Function
 
     ' A folder of the mailbox ("Inbox\Projects") as a new Outlook Application sees it.
     Private Shared Function Folder(ByVal folderPath As String) As Object
@@ -112,7 +94,7 @@ Public Class ToolTests
             f.AddEmail("Inbox", "1.eml", "Report", "Ann <ann@acme.com>", "text:Hello", "file:report.txt=R1")
             f.AddEmail("Inbox\Projects", "1.eml", "Plan", "Bob <bob@b.org>", "html:<html><body><p>Hi</p></body></html>", "file:plan.txt=P2")
 
-            Dim said = Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Pick("Inbox", "Projects"))
+            Dim said = Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Dialogs.Pick("Inbox", "Projects"))
 
             Assert.Contains("Attachment Save Processing Status: Processing complete", said)
             Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
@@ -138,11 +120,11 @@ Public Class ToolTests
         Using f As New Fixture("ImitateOutlookFolders", "1", "IncludeMailboxName", "1", "RemoveAttachment", "0", "AddURL", "0")
             f.AddEmail("Inbox\Projects", "1.eml", "Plan", "Bob <bob@b.org>", "text:Hi", "file:plan.txt=P")
 
-            Tool(f, "cmdProcessNow2", Run("cmdSingleFolder", "cmdProcessNow", "cmdOK"), Pick("Projects"))
+            Tool(f, "cmdProcessNow2", Run("cmdSingleFolder", "cmdProcessNow", "cmdOK"), Dialogs.Pick("Projects"))
             Assert.Equal("plan.txt", Files(f.SaveDir & "Mailbox/Inbox/Projects"))
 
             Dialogs.Find(Of CheckBox)(f.Page, "chkIncludeMailboxName").Checked = False
-            Tool(f, "cmdProcessNow2", Run("cmdSingleFolder", "cmdProcessNow", "cmdOK"), Pick("Projects"))
+            Tool(f, "cmdProcessNow2", Run("cmdSingleFolder", "cmdProcessNow", "cmdOK"), Dialogs.Pick("Projects"))
             Assert.Equal("plan.txt", Files(f.SaveDir & "Inbox/Projects"))
         End Using
     End Sub
@@ -157,7 +139,7 @@ Public Class ToolTests
             f.AddEmail("Inbox", "09x.eml", "No attachment", "Ann <ann@acme.com>", "text:Hi")
             f.AddEmail("Inbox", "11x.eml", "No attachment", "Ann <ann@acme.com>", "text:Hi")
 
-            Dim said = Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Pick("Inbox"))
+            Dim said = Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Dialogs.Pick("Inbox"))
 
             Assert.Contains("Trial Limit Reached: This trial version of Attachment Save processes the attachments of only 10 emails. Please buy the full version to process more.", said)
             Assert.DoesNotContain("Attachment Save Processing Status: Processing complete", said)
@@ -186,7 +168,7 @@ Public Class ToolTests
                 Dim said = Tool(f, "cmdUndo", Later(Sub(form)
                                                          Dialogs.Find(Of CheckBox)(form, "chkDeleteFile").Checked = True
                                                          Run("cmdMultiFolder", "cmdUndo", "cmdOK")(form)
-                                                     End Sub), Pick("Inbox"))
+                                                     End Sub), Dialogs.Pick("Inbox"))
 
                 Assert.Contains("Undo Complete: The saved files have been attached to their emails again and the links removed.", said)
                 Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
@@ -225,7 +207,7 @@ Public Class ToolTests
                                                            Dialogs.Find(Of TextBox)(form, "txtSearchFor").Text = "acme"
                                                            Dialogs.Find(Of TextBox)(form, "txtReplaceWith").Text = "Widgets"
                                                            Run("cmdExecute", "cmdExit")(form)
-                                                       End Sub), Pick("Projects"))
+                                                       End Sub), Dialogs.Pick("Projects"))
 
             Assert.False(enabledWhileBlank)
             Assert.Contains("Update Complete: 4 items updated.", said)
@@ -384,7 +366,7 @@ Public Class ToolTests
             f.AddEmail("Inbox", "1.eml", "In", "Ann <ann@acme.com>", "text:Hi", "file:in.txt=i")
             f.AddEmail("Sent Items", "1.eml", "Out", "Me <me@a.org>", "text:Hi", "file:out.txt=o")
 
-            Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Pick("Inbox", "Sent Items"))
+            Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Dialogs.Pick("Inbox", "Sent Items"))
 
             Assert.Equal("in.txt,out.txt", Files(f.SaveDir))
             Assert.Equal("in.txt", Names(Items("Inbox")(0).Attachments))

@@ -381,4 +381,43 @@ Public Class ToolTests
         End Using
     End Sub
 
+    ' Cancel, clicked while Process Now runs, stops it after the item it is on.
+    <Fact>
+    Public Sub CancelStopsProcessNowAfterTheCurrentItem()
+        Using f As New Fixture("ImitateOutlookFolders", "0", "RemoveAttachment", "0", "AddURL", "0")
+            For i As Integer = 1 To 3
+                f.AddEmail("Inbox", i & ".eml", "Mail " & i, "Ann <ann@acme.com>", "text:Hi", "file:f" & i & ".txt=" & i)
+            Next
+
+            Dim said = Tool(f, "cmdProcessNow2", Later(Sub(form)
+                                                           Dialogs.Press("cmdMultiFolder")(form)
+                                                           form.BeginInvoke(New MethodInvoker(Sub() Dialogs.Press("cmdCancel")(form)))
+                                                           Dialogs.Press("cmdProcessNow")(form)
+                                                           Dialogs.Press("cmdOK")(form)
+                                                       End Sub), Dialogs.Pick("Inbox"))
+
+            Assert.Contains("Attachment Save Processing Status: Processing complete", said)
+            Assert.Equal("f3.txt", Files(f.SaveDir))
+        End Using
+    End Sub
+
+    ' LinkLocation "Top" puts the link before the body, in each format.
+    <Fact>
+    Public Sub LinksGoOnTopWhenAsked()
+        Using f As New Fixture("LinkLocation", "Top")
+            Directory.CreateDirectory(f.SaveDir)
+            f.AddEmail("Inbox", "1.eml", "Text", "Ann <ann@acme.com>", "text:Hello", "file:a.txt=A")
+            f.AddEmail("Inbox", "2.eml", "Rich", "Ann <ann@acme.com>", "rtf:{\rtf1\ansi Dear Ann\par }", "file:b.txt=B")
+            f.AddEmail("Inbox", "3.eml", "Html", "Ann <ann@acme.com>", "html:<html><body><p>Hi</p></body></html>", "file:c.txt=C")
+            For Each mail As Object In Items("Inbox")
+                CheckForAttachments(mail, 1, 1, 0, 1, 0, 0, f.SaveDir, False)
+            Next
+
+            Dim mails = Items("Inbox")
+            Assert.StartsWith("Attachment saved to <file:///" & f.SaveDir & "a.txt>" & vbCrLf & "Hello", mails(0).Body)
+            Assert.StartsWith("Attachment saved to <file:///" & f.SaveDir & "b.txt>", mails(1).Body)
+            Assert.Matches("<body><p>Attachment saved to <a href=""file:///[^""]*c.txt"">[^<]*</a></p><p>Hi</p>", mails(2).HTMLBody)
+        End Using
+    End Sub
+
 End Class

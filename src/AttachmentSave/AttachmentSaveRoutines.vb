@@ -98,7 +98,7 @@ ErrorHandler:
             SaveAttachment = ""
             fileName = attachment.FileName
             If Flag("AutomaticRename", "1") Then fileName = RenameByTemplate(item, fileName)
-            fileName = ValidFileName(fileName)
+            fileName = YSUtil_NormalizePath(fileName, "-")
 
             target = rootSavePath & fileName
             If Flag("OverwriteWanted", "0") Then
@@ -177,15 +177,6 @@ ErrorHandler:
             name = Replace(name, "<received date>", CDate(item.ReceivedDate).ToString(Setting("AutomaticRenameDateTimeFormat", "MM/dd/yyyy h:mm tt")), 1, -1, CompareMethod.Text)
             If Not name.EndsWith(Path.GetExtension(fileName), StringComparison.OrdinalIgnoreCase) Then name = name & Path.GetExtension(fileName)
             Return name
-        End Function
-
-        ' Characters a Windows file name may not hold become "-".
-        Private Function ValidFileName(ByVal name As String) As String
-            Dim result As String = ""
-            For Each c As Char In name
-                result = result & If(c < " "c OrElse "\/:*?""<>|".IndexOf(c) >= 0, "-"c, c)
-            Next
-            Return result
         End Function
 
         ' Writes one link per saved file in the item's body format, at the top or the bottom as

@@ -386,9 +386,9 @@ ErrHandler:
         ' Only a real Checked state reacts, not Indeterminate. `And` evaluates both sides, which
         ' is harmless here because neither side has a side effect.
         If Not m_initializing And chkSaveByFrom.CheckState = System.Windows.Forms.CheckState.Checked Then
+            optFilteringRuleSaveOnly.Checked = True
             ' Focus goes to the matching text box so the user can type the value right away.
             txtSaveByFrom.Focus()
-            optFilteringRuleSaveOnly.Checked = True
         End If
         SetDirty()
     End Sub

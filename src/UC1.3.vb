@@ -68,7 +68,7 @@ Partial Public Class UC1
 				' Inbox, Sent Items and Deleted Items are never stored or listed, even when
 				' picked. nFolderIndex still advances for them, so keys follow the position in the
 				' picked list. Picking Inbox and then Projects writes FolderCount=2 but only
-				' FolderName1, leaving index 0 unwritten.
+				' FolderName1; a key an earlier choice left at index 0 is removed.
 				If strFolderEntryId <> sInboxFolderId And strFolderEntryId <> sSentFolderId And strFolderEntryId <> sDeletedItemsFolderId Then
 					strFolderName = kvp.Value.Name
 					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & nFolderIndex), strFolderName)
@@ -90,6 +90,8 @@ Partial Public Class UC1
 					lstFolderName.AddItem(strFolderName)
 
 					Call AttachmentSaveShared.AttachmentSaveRoutines.WriteToLog("ChooseFolder", "Storing folder: " & strFolderName)
+				ElseIf GetSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & nFolderIndex)) <> "" Then
+					DeleteSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & nFolderIndex))
 				End If
 				nFolderIndex += 1
 			Next kvp
@@ -175,6 +177,8 @@ ErrHandler:
 					lstFolderName.AddItem(strFolderName)
 
 					Call AttachmentSaveShared.AttachmentSaveRoutines.WriteToLog("ChooseFolder", "Storing folder: " & strFolderName)
+				ElseIf GetSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & CStr(nFolderIndex))) <> "" Then
+					DeleteSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & CStr(nFolderIndex)))
 				End If
 				' Advances for skipped default folders too, matching the key layout of
 				' cmdSingleFolder_Click.

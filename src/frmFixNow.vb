@@ -65,6 +65,7 @@ Friend Class frmFixNow
         Tmp = 24
         If nCount = 0 Then
             MsgBox(YSUtil_GetHelpForControl(m_langStrings, 276), , "Attachment Save")
+            m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
             Exit Sub
         End If
 
@@ -276,9 +277,6 @@ ErrorHandler:
                         strBody = email.RTFBody
                     End If
                     Tmp = 32
-                    ' The search, the replacement and the body written back all use this
-                    ' lowercased copy, so a saved body is entirely lower case.
-                    strBody = LCase(strBody)
                     ofl = True
                     startPos = 1
                     Do While ofl = True

@@ -236,7 +236,7 @@ ErrorHandler:
         l_intLastLineNo = 24
         If l_intCount = 0 Then
             MsgBox(YSUtil_GetHelpForControl(m_langStrings, 276), MsgBoxStyle.OkOnly, "Attachment Save")
-            Exit Sub
+            GoTo labelExit
         End If
 
         l_intLastLineNo = 26

@@ -165,6 +165,7 @@ LocalError:
         ' With no folders chosen, show a message and do nothing else.
         If (numItems = 0) Then
             MsgBox(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 276), , "Attachment Save")
+            m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
             Exit Sub
         End If
 

@@ -248,7 +248,7 @@ ErrSection:
     ''' Picks HTMLBody, RTFBody or Body according to the editor format. It returns True even when
     ''' the search text is blank and nothing is done.
     ''' </summary>
-    Private Function UpdateEmailBody(ByRef email As Object, ByRef searchFor As String, ByRef replaceWith As String) As Boolean
+    Private Function UpdateEmailBody(ByRef email As Object, ByVal searchFor As String, ByVal replaceWith As String) As Boolean
         On Error GoTo ErrSection
 
         Cursor.Current = Cursors.WaitCursor

@@ -115,6 +115,9 @@ Public Class PageTests
             C(Of RadioButton)(page, "optFilteringRuleSaveOnly").Checked = True
             Assert.True(C(Of CheckBox)(page, "chkSaveBySubject").Checked)
             Assert.False(C(Of CheckBox)(page, "chkSaveByName").Checked)
+            C(Of RadioButton)(page, "optFilteringRuleSaveAll").Checked = True
+            C(Of TextBox)(page, "txtSaveByFrom").Text = "b"
+            Assert.True(C(Of TextBox)(page, "txtSaveByFrom").Focused)
 
             Check(C(Of CheckBox)(page, "chkExecute"), True)
             Assert.True(C(Of ComboBox)(page, "cboExecuteOn").Enabled And C(Of TextBox)(page, "txtExecuteCommandLine").Enabled And C(Of Button)(page, "cmdExecuteBrowseForProgram").Enabled)
@@ -207,7 +210,7 @@ Public Class PageTests
     ' J7
     <Fact>
     Public Sub ChosenFolderIsStoredAndListed()
-        Using f As New Fixture(), d As New Dialogs(Dialogs.Pick("Projects"))
+        Using f As New Fixture(), d As New Dialogs(Dialogs.Pick("Projects"), Dialogs.Pick("Inbox"))
             Directory.CreateDirectory(Path.Combine(f.Mailbox, "Projects"))
             Dim page = f.Open()
             Dim logStart As Long = LogLength()
@@ -217,6 +220,8 @@ Public Class PageTests
             Assert.Equal({"Projects"}, C(Of ListBox)(page, "lstFolderName").Items.Cast(Of String)())
             Assert.True(C(Of CheckBox)(page, "chkAutomatic").Checked)
             Assert.Contains("Storing folder: Projects", LogSince(logStart))
+            C(Of Button)(page, "cmdSingleFolder").PerformClick()
+            Assert.Equal({"1", ""}, {f.Setting("FolderCount"), f.Setting("FolderName0")})
         End Using
     End Sub
 
@@ -378,10 +383,10 @@ Public Class PageTests
         End Using
     End Sub
 
-    ' Picked Inbox is not stored but keeps its index, and FolderCount counts it, so a new load still finds the next folder.
+    ' Picked Inbox is not stored but keeps its index (a name an earlier choice stored there goes), and FolderCount counts it, so a new load still finds the next folder.
     <Fact>
     Public Sub InboxAmongPickedFoldersKeepsItsIndex()
-        Using f As New Fixture(), d As New Dialogs(Dialogs.Pick("Inbox", "Projects"))
+        Using f As New Fixture("FolderName0", "Projects"), d As New Dialogs(Dialogs.Pick("Inbox", "Projects"))
             Directory.CreateDirectory(Path.Combine(f.Mailbox, "Projects"))
             Dim page = f.Open()
             C(Of Button)(page, "cmdMultiFolders").PerformClick()

@@ -5,6 +5,7 @@ Public Class ToolTests
     Private Const Busy As String = "EngineQueue: AttachmentSave; Status:Busy"
     Private Const Ready As String = "EngineQueue: AttachmentSave; Status:Ready"
     Private Const Paperclip As String = "Paperclip retained by Attachment Save"
+    Private Const NoFolders As String = "Attachment Save: No folders have been chosen. Please choose at least one folder first."
 
     ' Opens the page on the tab holding the button, clicks it as a user does and answers the windows
     ' that open; gives back what they said. The designer hides Fix Now, so its OnClick is raised.
@@ -94,10 +95,17 @@ Public Class ToolTests
             f.AddEmail("Inbox", "1.eml", "Report", "Ann <ann@acme.com>", "text:Hello", "file:report.txt=R1")
             f.AddEmail("Inbox\Projects", "1.eml", "Plan", "Bob <bob@b.org>", "html:<html><body><p>Hi</p></body></html>", "file:plan.txt=P2")
 
-            Dim said = Tool(f, "cmdProcessNow2", Run("cmdMultiFolder", "cmdProcessNow", "cmdOK"), Dialogs.Pick("Inbox", "Projects"))
+            Dim cancelLeftOn As Boolean = True
+            Dim said = Tool(f, "cmdProcessNow2", Later(Sub(form)
+                                                             Dialogs.Press("cmdProcessNow")(form)
+                                                             cancelLeftOn = Dialogs.Find(Of Button)(form, "cmdCancel").Enabled
+                                                             Run("cmdMultiFolder", "cmdProcessNow", "cmdOK")(form)
+                                                         End Sub), Sub(box) box.Close(), Dialogs.Pick("Inbox", "Projects"))
 
+            Assert.Equal(NoFolders, said(1))
+            Assert.False(cancelLeftOn)
             Assert.Contains("Attachment Save Processing Status: Processing complete", said)
-            Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
+            Assert.Equal(New String() {Busy, Ready, Busy, Ready}, f.Host.Engine.Messages)
             Assert.Equal("R1", File.ReadAllText(f.SaveDir & "report.txt"))
             Assert.Equal("P2", File.ReadAllText(f.SaveDir & "plan.txt"))
             Assert.True(File.GetAttributes(f.SaveDir & "report.txt").HasFlag(FileAttributes.ReadOnly))
@@ -167,11 +175,12 @@ Public Class ToolTests
 
                 Dim said = Tool(f, "cmdUndo", Later(Sub(form)
                                                          Dialogs.Find(Of CheckBox)(form, "chkDeleteFile").Checked = True
-                                                         Run("cmdMultiFolder", "cmdUndo", "cmdOK")(form)
-                                                     End Sub), Dialogs.Pick("Inbox"))
+                                                         Run("cmdUndo", "cmdMultiFolder", "cmdUndo", "cmdOK")(form)
+                                                     End Sub), Sub(box) box.Close(), Dialogs.Pick("Inbox"))
 
+                Assert.Equal(NoFolders, said(1))
                 Assert.Contains("Undo Complete: The saved files have been attached to their emails again and the links removed.", said)
-                Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
+                Assert.Equal(New String() {Busy, Ready, Busy, Ready}, f.Host.Engine.Messages)
                 Dim mails = Items("Inbox")
                 Assert.Equal("a.txt|b.txt|c.txt", String.Join("|", mails.Select(Function(m) Names(m.Attachments))))
                 Assert.Equal(3, mails(0).Attachments.Item(1).Size)
@@ -192,11 +201,11 @@ Public Class ToolTests
     <Fact>
     Public Sub UpdateNowReplacesTextInTheItemsOfTheChosenFolder()
         Using f As New Fixture()
-            f.AddEmail("Inbox\Projects", "1.eml", "Text", "Ann <ann@acme.com>", "text:Call ACME today")
-            f.AddEmail("Inbox\Projects", "2.eml", "Html", "Ann <ann@acme.com>", "html:<html><body><p>Acme rocks</p></body></html>")
-            f.AddEmail("Inbox\Projects", "3.eml", "Rich", "Ann <ann@acme.com>", "rtf:{\rtf1\ansi Visit Acme\par }")
-            AddHeader(f.AddEmail("Inbox\Projects", "4.eml", "Carl", "Carl <carl@c.org>", "text:Works at aCmE"), "X-Message-Class: IPM.Contact")
-            f.AddEmail("Inbox", "1.eml", "Elsewhere", "Ann <ann@acme.com>", "text:ACME")
+            f.AddEmail("Inbox\Projects", "1.eml", "Text", "Ann <ann@acme.com>", "text:Call C:\ACME\docs today")
+            f.AddEmail("Inbox\Projects", "2.eml", "Html", "Ann <ann@acme.com>", "html:<html><body><p>C:\Acme\docs rocks</p></body></html>")
+            f.AddEmail("Inbox\Projects", "3.eml", "Rich", "Ann <ann@acme.com>", "rtf:{\rtf1\ansi Visit C:\\Acme\\docs\par }")
+            AddHeader(f.AddEmail("Inbox\Projects", "4.eml", "Carl", "Carl <carl@c.org>", "text:Works at c:\aCmE\docs"), "X-Message-Class: IPM.Contact")
+            f.AddEmail("Inbox", "1.eml", "Elsewhere", "Ann <ann@acme.com>", "text:C:\ACME\docs")
             Dim enabledWhileBlank As Boolean = True
 
             Dim said = Tool(f, "cmdUpdateNow", Later(Sub(form)
@@ -204,8 +213,8 @@ Public Class ToolTests
                                                            Dim execute As Button = Dialogs.Find(Of Button)(form, "cmdExecute")
                                                            Dialogs.Find(Of TextBox)(form, "txtSearchFor").Text = "  "
                                                            enabledWhileBlank = execute.Enabled
-                                                           Dialogs.Find(Of TextBox)(form, "txtSearchFor").Text = "acme"
-                                                           Dialogs.Find(Of TextBox)(form, "txtReplaceWith").Text = "Widgets"
+                                                           Dialogs.Find(Of TextBox)(form, "txtSearchFor").Text = "c:\acme\docs"
+                                                           Dialogs.Find(Of TextBox)(form, "txtReplaceWith").Text = "D:\Widgets"
                                                            Run("cmdExecute", "cmdExit")(form)
                                                        End Sub), Dialogs.Pick("Projects"))
 
@@ -213,12 +222,12 @@ Public Class ToolTests
             Assert.Contains("Update Complete: 4 items updated.", said)
             Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
             Dim mails = Items("Inbox\Projects")
-            Assert.Equal("Call Widgets today", mails(0).Body)
-            Assert.Contains("<p>Widgets rocks</p>", mails(1).HTMLBody)
-            Assert.Equal("{\rtf1\ansi Visit Widgets\par }", mails(2).RTFBody)
+            Assert.Equal("Call D:\Widgets today", mails(0).Body)
+            Assert.Contains("<p>D:\Widgets rocks</p>", mails(1).HTMLBody)
+            Assert.Equal("{\rtf1\ansi Visit D:\\Widgets\par }", mails(2).RTFBody)
             Assert.Equal("ContactItem", TypeName(mails(3)))
-            Assert.Equal("Works at Widgets", mails(3).Body)
-            Assert.Equal("ACME", Items("Inbox")(0).Body)
+            Assert.Equal("Works at D:\Widgets", mails(3).Body)
+            Assert.Equal("C:\ACME\docs", Items("Inbox")(0).Body)
         End Using
     End Sub
 
@@ -227,13 +236,16 @@ Public Class ToolTests
     <Fact>
     Public Sub FixNowWrapsBareLinksOnlyInPaperclipEmails()
         Using f As New Fixture()
+            Assert.Equal(NoFolders, Tool(f, "cmdFixNow", Run("cmdExecute", "cmdExit"))(1))
+            Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
+            f.Host.Engine.Messages.Clear()
             Dim inbox As Object = Folder("Inbox")
             SaveSetting("Elneto", "AttachmentSave", "FolderCount", "1")
             SaveSetting("Elneto", "AttachmentSave", "FolderName0", "Inbox")
             SaveSetting("Elneto", "AttachmentSave", "FolderEntryId0", inbox.EntryID)
             SaveSetting("Elneto", "AttachmentSave", "FolderStoreId0", inbox.StoreID)
-            f.AddEmail("Inbox", "1.eml", "Bare", "Ann <ann@acme.com>", "text:attachment saved to file:///saved/report.txt" & vbCrLf & "bye", "file:paperclip.ico=x")
-            f.AddEmail("Inbox", "2.eml", "Rich", "Ann <ann@acme.com>", "rtf:{\rtf1\ansi attachment saved to file:///saved/memo.txt\par }", "file:paperclip.ico=x")
+            f.AddEmail("Inbox", "1.eml", "Bare", "Ann <ann@acme.com>", "text:Attachment saved to file:///Saved/Report.txt" & vbCrLf & "Bye", "file:paperclip.ico=x")
+            f.AddEmail("Inbox", "2.eml", "Rich", "Ann <ann@acme.com>", "rtf:{\rtf1\ansi Attachment saved to file:///saved/Memo.txt\par }", "file:paperclip.ico=x")
             Dim wrapped As String = f.AddEmail("Inbox", "3.eml", "Wrapped", "Ann <ann@acme.com>", "text:Attachment saved to <file:///saved/notes.md>" & vbCrLf, "file:paperclip.ico=x")
             Dim other As String = f.AddEmail("Inbox", "4.eml", "Other", "Ann <ann@acme.com>", "text:Attachment saved to file:///saved/list.txt" & vbCrLf, "file:list.txt=x")
             Dim before As String = File.ReadAllText(wrapped) & File.ReadAllText(other)
@@ -243,8 +255,8 @@ Public Class ToolTests
             Assert.Contains("Fix Complete: 2 items updated.", said)
             Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
             Dim mails = Items("Inbox")
-            Assert.Equal("attachment saved to <file:///saved/report.txt>" & vbCrLf & "bye", mails(0).Body)
-            Assert.Equal("{\rtf1\ansi attachment saved to <file:///saved/memo.txt>\par }", mails(1).RTFBody)
+            Assert.Equal("Attachment saved to <file:///Saved/Report.txt>" & vbCrLf & "Bye", mails(0).Body)
+            Assert.Equal("{\rtf1\ansi Attachment saved to <file:///saved/Memo.txt>\par }", mails(1).RTFBody)
             Assert.Equal(before, File.ReadAllText(wrapped) & File.ReadAllText(other))
         End Using
     End Sub

@@ -62,9 +62,9 @@ Partial Public Class UC1
         ' do the work for the Control Panel
         ' check the old value against the new value
         theHost = m_host.Engine
-        ' RefreshHotkey is sent only when the enabled state differs from the stored one.
-        ' CheckState gives 0, 1 or 2 (indeterminate).
-        If (originalHotkey <> Me.chkEnableHotkey.CheckState) Then
+        ' RefreshHotkey is sent when the enabled state differs from the stored one, or when the
+        ' keystroke of an enabled hotkey changed. CheckState gives 0, 1 or 2 (indeterminate).
+        If (originalHotkey <> Me.chkEnableHotkey.CheckState) Or (Me.chkEnableHotkey.CheckState = CheckState.Checked And originalHotkeyKeystroke <> newHotkeyKeystroke) Then
             ' The previous keystroke is written before the message is sent.
             Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "OldHotkeyKeystroke", originalHotkeyKeystroke)
             theHost.YSSendMessageToModule("AttachmentSave", "RefreshHotkey")

@@ -111,6 +111,8 @@ ErrHandler:
 	End Sub
 
 	Private Sub cmdMultiFolders_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMultiFolders.Click
+		On Error GoTo ErrHandler
+
 		Dim oOutlook As Microsoft.Office.Interop.Outlook.Application = m_host.OutlookApplication
 		Dim oNameSpace As Microsoft.Office.Interop.Outlook.NameSpace
 		Dim oFolder As Microsoft.Office.Interop.Outlook.MAPIFolder
@@ -131,8 +133,7 @@ ErrHandler:
 
 		strTitle = "Select the folders to scan for attachments"
 
-		' Same steps as cmdSingleFolder_Click except True is passed as the second argument and
-		' there is no error handler, so an exception leaves the caller to handle it.
+		' Same steps as cmdSingleFolder_Click except True is passed as the second argument.
 		bSelected = util.PickOutlookFolders(oOutlook, True, m_synchronizeFolderList, strTitle, "")
 
 		util = Nothing
@@ -189,6 +190,12 @@ ErrHandler:
 			m_needToWarn = True
 			SetDirty()
 		End If
+
+		Exit Sub
+
+ErrHandler:
+		Call CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "AttachmentSave.ChooseMultiFolder")
+		Err.Clear()
 	End Sub
 
 	Private Sub cmdFixNow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFixNow.Click
@@ -282,7 +289,7 @@ ErrHandler:
 		Exit Sub
 
 ErrHandler:
-		Call CYSUtil.YSUtil_MsgBox("Error occurred at line " & CStr(nErrBreak) & ".  Reason: " & Err.Description, MsgBoxResult.OK, "AttachmentSave.Show")
+		Call CYSUtil.YSUtil_MsgBox("Error occurred at line " & CStr(nErrBreak) & ".  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "AttachmentSave.Show")
 	End Sub
 
 	Private Sub UserControl_Terminate()
@@ -355,7 +362,7 @@ ErrHandler:
             Exit Property
 
 ErrHandler:
-            Call CYSUtil.YSUtil_MsgBox("Error occurred at line " & CStr(nErrBreak) & ".  Reason: " & Err.Description, MsgBoxResult.OK, "AttachmentSave.Enabled")
+            Call CYSUtil.YSUtil_MsgBox("Error occurred at line " & CStr(nErrBreak) & ".  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "AttachmentSave.Enabled")
         End Set
 	End Property
 

@@ -188,9 +188,12 @@ ErrorHandler:
                 GoTo labelExit
             End If
         End If
-        ' Reset on every run so a cancel from an earlier run does not stop this one.
+        ' Reset on every run so a cancel from an earlier run does not stop this one. Process Now
+        ' and Exit stay disabled until the run ends, so neither can act in the middle of it.
         m_keepGoing = True
         cmdCancel.Enabled = True
+        cmdProcessNow.Enabled = False
+        cmdOK.Enabled = False
         l_m_olNS = m_olApp.GetNamespace("MAPI")
         l_intLastLineNo = 6
         ' GetSetting returns a string, and assigning it to an Integer converts it. A stored value
@@ -417,6 +420,8 @@ labelExit:
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
 
         cmdCancel.Enabled = False
+        cmdProcessNow.Enabled = True
+        cmdOK.Enabled = True
         l_m_olNS = Nothing
         l_m_obj = Nothing
         l_m_itmItems = Nothing
@@ -426,6 +431,8 @@ ErrorHandler:
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
         YSUtil_MsgBox("Error occurred.  LastLineNumber: " & CStr(l_intLastLineNo) & ";  Reason: " & Err.Description, vbOKOnly, "ProcessNow")
         cmdCancel.Enabled = False
+        cmdProcessNow.Enabled = True
+        cmdOK.Enabled = True
     End Sub
 
     ' change strings to be allowable as directory
@@ -547,8 +554,8 @@ ErrorHandler:
     Private Sub frmProcessNow_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         ' KeyPreview is set on the form, so Esc (27) closes it from any control, without saving
-        ' the folder selection.
-        If KeyAscii = 27 Then
+        ' the folder selection; like Exit, not while a run is going on.
+        If KeyAscii = 27 And cmdOK.Enabled Then
             Me.Close()
         End If
 

@@ -192,9 +192,9 @@ ErrorHandler:
         Execute = nUCount
         Exit Function
 
-' Any error ends this folder's loop. Execute is assigned only on the normal path, so the folder
-' then counts as 0 updated.
+' Any error ends this folder's loop. The items saved before it still count as updated.
 ErrorHandler:
+        Execute = nUCount
         strMsg = "An error occurred processing an item." & vbCrLf &
             "Last Line Number: " & CStr(Tmp) & vbCrLf &
             "Reason: " & Err.Description
@@ -312,9 +312,9 @@ ErrorHandler:
                                     End If
                                     WriteToLog("FixURLUtility", "SearchFor: " & SearchFor)
                                     WriteToLog("FixURLUtility", "ReplaceWith: " & ReplaceWith)
-                                    ' Replace changes every copy of the span in the body, not just
-                                    ' this occurrence.
-                                    strBody = Replace(strBody, SearchFor, ReplaceWith, , , CompareMethod.Text)
+                                    ' Only this occurrence is wrapped; a copy already in brackets
+                                    ' stays as it is.
+                                    strBody = Strings.Left(strBody, POSbs - 1) & ReplaceWith & Mid(strBody, POSe + 1)
                                     Tmp = 34
                                     If sEditorFormat = "TEXT" Then
                                         email.body = strBody

@@ -46,9 +46,9 @@ Friend Class frmSavePath
             SaveFileDialog1.FileName = savePath
         End If
 
-        ' With no dot, DefaultExt stays as it was.
+        ' With no dot in the file name, DefaultExt stays as it was.
         iPos = InStrRev(savePath, ".")
-        If iPos Then
+        If iPos > InStrRev(savePath, "\") Then
             sExtension = Microsoft.VisualBasic.Right(savePath, Len(savePath) - iPos)
             Call AttachmentSave.AttachmentSaveShared.AttachmentSaveRoutines.WriteToLog("SaveAs", "File Extension: " & sExtension)
             SaveFileDialog1.DefaultExt = sExtension

@@ -228,7 +228,7 @@ Public Class PageTests
     ' J8
     <Fact>
     Public Sub HotkeyChosenByHostIsShownAndStored()
-        Using f As New Fixture()
+        Using f As New Fixture("HotkeyEnabled", "1")
             Directory.CreateDirectory(f.SaveDir)
             Dim page = f.Open()
             f.Host.HotkeyText = "Ctrl+F5"
@@ -237,6 +237,8 @@ Public Class PageTests
             Assert.True(page.Dirty)
             page.Apply()
             Assert.Equal("Ctrl+F5", f.Setting("HotkeyKeystroke"))
+            Assert.Equal({"AttachmentSave: RefreshHotkey"}, f.Host.Engine.Messages)
+            Assert.Equal("F3", f.Setting("OldHotkeyKeystroke"))
         End Using
     End Sub
 
@@ -384,9 +386,14 @@ Public Class PageTests
     End Sub
 
     ' Picked Inbox is not stored but keeps its index (a name an earlier choice stored there goes), and FolderCount counts it, so a new load still finds the next folder.
+    ' A picked folder that can no longer be found is reported.
     <Fact>
     Public Sub InboxAmongPickedFoldersKeepsItsIndex()
-        Using f As New Fixture("FolderName0", "Projects"), d As New Dialogs(Dialogs.Pick("Inbox", "Projects"))
+        Dim gone As Action(Of Form) = Sub(form)
+                                          Directory.Delete(Path.Combine(Environment.GetEnvironmentVariable("OUTLOOK_MAILBOX"), "Projects"))
+                                          Dialogs.Pick("Projects")(form)
+                                      End Sub
+        Using f As New Fixture("FolderName0", "Projects"), d As New Dialogs(Dialogs.Pick("Inbox", "Projects"), gone)
             Directory.CreateDirectory(Path.Combine(f.Mailbox, "Projects"))
             Dim page = f.Open()
             C(Of Button)(page, "cmdMultiFolders").PerformClick()
@@ -394,6 +401,8 @@ Public Class PageTests
             Assert.Equal({"Projects"}, C(Of ListBox)(page, "lstFolderName").Items.Cast(Of String)())
             f.Window.Dispose()
             Assert.Equal({"Projects"}, C(Of ListBox)(f.Open(), "lstFolderName").Items.Cast(Of String)())
+            C(Of Button)(f.Page, "cmdMultiFolders").PerformClick()
+            Assert.StartsWith("AttachmentSave.ChooseMultiFolder: Error occurred.", d.Said.Last())
         End Using
     End Sub
 

@@ -393,7 +393,7 @@ Public Class ToolTests
         End Using
     End Sub
 
-    ' Cancel, clicked while Process Now runs, stops it after the item it is on.
+    ' Cancel, clicked while Process Now runs, stops it after the item it is on; Process Now, Exit and Esc do nothing then.
     <Fact>
     Public Sub CancelStopsProcessNowAfterTheCurrentItem()
         Using f As New Fixture("ImitateOutlookFolders", "0", "RemoveAttachment", "0", "AddURL", "0")
@@ -403,12 +403,18 @@ Public Class ToolTests
 
             Dim said = Tool(f, "cmdProcessNow2", Later(Sub(form)
                                                            Dialogs.Press("cmdMultiFolder")(form)
-                                                           form.BeginInvoke(New MethodInvoker(Sub() Dialogs.Press("cmdCancel")(form)))
+                                                           form.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                  Dialogs.Press("cmdProcessNow")(form)
+                                                                                                  Dialogs.Press("cmdOK")(form)
+                                                                                                  GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {New KeyPressEventArgs(ChrW(27))})
+                                                                                                  Dialogs.Press("cmdCancel")(form)
+                                                                                              End Sub))
                                                            Dialogs.Press("cmdProcessNow")(form)
                                                            Dialogs.Press("cmdOK")(form)
                                                        End Sub), Dialogs.Pick("Inbox"))
 
-            Assert.Contains("Attachment Save Processing Status: Processing complete", said)
+            Assert.Equal(1, said.Where(Function(text) text = "Attachment Save Processing Status: Processing complete").Count())
+            Assert.Equal(New String() {Busy, Ready}, f.Host.Engine.Messages)
             Assert.Equal("f3.txt", Files(f.SaveDir))
         End Using
     End Sub

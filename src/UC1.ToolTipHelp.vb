@@ -20,8 +20,7 @@ Partial Public Class UC1
         ' The name comes from this handler's own field, not from eventSender, so each handler
         ' always sends one fixed string. Any extra control added to its Handles clause would
         ' report this control's name.
-        Dim name = lblHotkey.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblHotkey.Name)
     End Sub
 
     ''' <summary>
@@ -30,19 +29,13 @@ Partial Public Class UC1
     ''' that name.
     ''' </summary>
     Private Sub cmdChooseHotkeys_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdChooseHotkeys.MouseMove
-        Dim name = cmdChooseHotkeys.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdChooseHotkeys.Name)
     End Sub
 
     Private Sub chkEnableButton_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkEnableButton.MouseMove
-        Dim name = chkEnableButton.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkEnableButton.Name)
     End Sub
 
-    ''' <summary>
-    ''' Option buttons pass Name straight to HandleMouseMove without a local. The value sent is the
-    ''' same as in the local-variable form the other handlers use.
-    ''' </summary>
     Private Sub optFilteringRuleSaveAll_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles optFilteringRuleSaveAll.MouseMove
         HandleMouseMove(optFilteringRuleSaveAll.Name)
     End Sub
@@ -52,43 +45,35 @@ Partial Public Class UC1
     End Sub
 
     Private Sub txtSaveByFrom_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveByFrom.MouseMove
-        Dim name = txtSaveByFrom.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtSaveByFrom.Name)
     End Sub
 
     Private Sub chkSaveByFrom_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveByFrom.MouseMove
-        Dim name = chkSaveByFrom.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSaveByFrom.Name)
     End Sub
 
     Private Sub txtSaveByName_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveByName.MouseMove
-        Dim name = txtSaveByName.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtSaveByName.Name)
     End Sub
 
     Private Sub chkSaveByName_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveByName.MouseMove
-        Dim name = chkSaveByName.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSaveByName.Name)
     End Sub
 
     Private Sub txtSaveByAttachmentSize_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveByAttachmentSize.MouseMove
-        Dim name = txtSaveByAttachmentSize.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtSaveByAttachmentSize.Name)
     End Sub
 
     Private Sub chkSaveByAttachmentSize_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveByAttachmentSize.MouseMove
-        Dim name = chkSaveByAttachmentSize.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSaveByAttachmentSize.Name)
     End Sub
 
     Private Sub chkSaveBySubject_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveBySubject.MouseMove
-        Dim name = chkSaveBySubject.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSaveBySubject.Name)
     End Sub
 
     Private Sub txtSaveBySubject_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveBySubject.MouseMove
-        Dim name = txtSaveBySubject.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtSaveBySubject.Name)
     End Sub
 
     Private Sub frmFilteringRules_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmFilteringRules.MouseMove
@@ -101,13 +86,11 @@ Partial Public Class UC1
     End Sub
 
     Private Sub txtSaveFolder_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveFolder.MouseMove
-        Dim name = txtSaveFolder.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtSaveFolder.Name)
     End Sub
 
     Private Sub cmdSaveFolder_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSaveFolder.MouseMove
-        Dim name = cmdSaveFolder.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdSaveFolder.Name)
     End Sub
 
     Private Sub frameSaveOptions_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frameSaveOptions.MouseMove
@@ -115,23 +98,19 @@ Partial Public Class UC1
     End Sub
 
     Private Sub chkAutomaticRename_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkAutomaticRename.MouseMove
-        Dim name = chkAutomaticRename.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkAutomaticRename.Name)
     End Sub
 
     Private Sub chkImitate_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkImitate.MouseMove
-        Dim name = chkImitate.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkImitate.Name)
     End Sub
 
     Private Sub chkIncludeMailboxName_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkIncludeMailboxName.MouseMove
-        Dim name = chkIncludeMailboxName.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkIncludeMailboxName.Name)
     End Sub
 
     Private Sub chkPromptToSave_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkPromptToSave.MouseMove
-        Dim name = chkPromptToSave.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkPromptToSave.Name)
     End Sub
 
     ''' <summary>
@@ -140,8 +119,7 @@ Partial Public Class UC1
     ''' change with it.
     ''' </summary>
     Private Sub Label1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseMove
-        Dim name = Label1.Name
-        HandleMouseMove(name)
+        HandleMouseMove(Label1.Name)
     End Sub
 
 
@@ -158,13 +136,11 @@ Partial Public Class UC1
     End Sub
 
     Private Sub chkExecute_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkExecute.MouseMove
-        Dim name = chkExecute.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkExecute.Name)
     End Sub
 
     Private Sub cboExecuteOn_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboExecuteOn.MouseMove
-        Dim name = cboExecuteOn.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cboExecuteOn.Name)
     End Sub
 
 
@@ -174,13 +150,11 @@ Partial Public Class UC1
     ''' option.
     ''' </summary>
     Private Sub txtExecuteCommandLine_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtExecuteCommandLine.MouseMove
-        Dim name = txtExecuteCommandLine.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtExecuteCommandLine.Name)
     End Sub
 
     Private Sub cmdExecuteBrowseForProgram_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdExecuteBrowseForProgram.MouseMove
-        Dim name = cmdExecuteBrowseForProgram.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdExecuteBrowseForProgram.Name)
     End Sub
 
     ''' <summary>
@@ -188,8 +162,7 @@ Partial Public Class UC1
     ''' is read, so only the Handles clause decides when it runs.
     ''' </summary>
     Private Sub txtDOSDestinationPath_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtDOSDestinationPath.MouseMove
-        Dim name = txtDOSDestinationPath.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtDOSDestinationPath.Name)
     End Sub
 
     ''' <summary>
@@ -197,19 +170,16 @@ Partial Public Class UC1
     ''' control's MouseMove keeps the (Object, MouseEventArgs) signature used here.
     ''' </summary>
     Private Sub cboDOSCommands_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboDOSCommands.MouseMove
-        Dim name = cboDOSCommands.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cboDOSCommands.Name)
     End Sub
 
 
     Private Sub chkErrorPrompt_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkErrorPrompt.MouseMove
-        Dim name = chkErrorPrompt.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkErrorPrompt.Name)
     End Sub
 
     Private Sub chkSaveEmailsWanted_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveEmailsWanted.MouseMove
-        Dim name = chkSaveEmailsWanted.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSaveEmailsWanted.Name)
     End Sub
 
     Private Sub frmEmailSettings_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmEmailSettings.MouseMove
@@ -217,30 +187,25 @@ Partial Public Class UC1
     End Sub
 
     Private Sub cboEmailFormats1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboEmailFormats1.MouseMove
-        Dim name = cboEmailFormats1.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cboEmailFormats1.Name)
     End Sub
 
     Private Sub lblEmailFormats1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblEmailFormats1.MouseMove
-        Dim name = lblEmailFormats1.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblEmailFormats1.Name)
     End Sub
 
     Private Sub cboEmailFormats2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboEmailFormats2.MouseMove
-        Dim name = cboEmailFormats2.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cboEmailFormats2.Name)
     End Sub
 
 
     Private Sub lblEmailFormats2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblEmailFormats2.MouseMove
-        Dim name = lblEmailFormats2.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblEmailFormats2.Name)
     End Sub
 
 
     Private Sub chkSaveAttachmentsWanted_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveAttachmentsWanted.MouseMove
-        Dim name = chkSaveAttachmentsWanted.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSaveAttachmentsWanted.Name)
     End Sub
 
     Private Sub frmAttachmentSettings_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmAttachmentSettings.MouseMove
@@ -248,59 +213,48 @@ Partial Public Class UC1
     End Sub
 
     Private Sub chkRemoveAttachment_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkRemoveAttachment.MouseMove
-        Dim name = chkRemoveAttachment.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkRemoveAttachment.Name)
     End Sub
 
     Private Sub chkAddURL_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkAddURL.MouseMove
-        Dim name = chkAddURL.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkAddURL.Name)
     End Sub
 
     Private Sub lblLinkLocation_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblLinkLocation.MouseMove
-        Dim name = lblLinkLocation.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblLinkLocation.Name)
     End Sub
 
     Private Sub cboLinkLocation_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboLinkLocation.MouseMove
-        Dim name = cboLinkLocation.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cboLinkLocation.Name)
     End Sub
 
 
     Private Sub lblLinkLocation2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblLinkLocation2.MouseMove
-        Dim name = lblLinkLocation2.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblLinkLocation2.Name)
     End Sub
 
     Private Sub chkRetainPaperclip_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkRetainPaperclip.MouseMove
-        Dim name = chkRetainPaperclip.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkRetainPaperclip.Name)
     End Sub
 
     Private Sub chkAutomaticReattachWanted_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkAutomaticReattachWanted.MouseMove
-        Dim name = chkAutomaticReattachWanted.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkAutomaticReattachWanted.Name)
     End Sub
 
     Private Sub chkSendRemoveAttachments_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSendRemoveAttachments.MouseMove
-        Dim name = chkSendRemoveAttachments.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSendRemoveAttachments.Name)
     End Sub
 
     Private Sub chkSendDeleteAttachments_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSendDeleteAttachments.MouseMove
-        Dim name = chkSendDeleteAttachments.Name
-        HandleMouseMove(name)
+        HandleMouseMove(chkSendDeleteAttachments.Name)
     End Sub
 
     Private Sub lblExclusionList_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblExclusionList.MouseMove
-        Dim name = lblExclusionList.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblExclusionList.Name)
     End Sub
 
     Private Sub txtExclusionList_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtExclusionList.MouseMove
-        Dim name = txtExclusionList.Name
-        HandleMouseMove(name)
+        HandleMouseMove(txtExclusionList.Name)
     End Sub
 
     ''' <summary>
@@ -308,8 +262,7 @@ Partial Public Class UC1
     ''' designer changes the value HandleMouseMove receives.
     ''' </summary>
     Private Sub Label2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Label2.MouseMove
-        Dim name = Label2.Name
-        HandleMouseMove(name)
+        HandleMouseMove(Label2.Name)
     End Sub
 
     Private Sub optReadWriteStatusDontChange_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles optReadWriteStatusDontChange.MouseMove
@@ -325,8 +278,7 @@ Partial Public Class UC1
     End Sub
 
     Private Sub cmdProcessNow2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdProcessNow2.MouseMove
-        Dim name = cmdProcessNow2.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdProcessNow2.Name)
     End Sub
 
     ''' <summary>
@@ -335,28 +287,23 @@ Partial Public Class UC1
     ''' string.
     ''' </summary>
     Private Sub lblUpdateNow_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblUpdateNow.MouseMove
-        Dim name = lblUpdateNow.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblUpdateNow.Name)
     End Sub
 
     Private Sub cmdUpdateNow_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdUpdateNow.MouseMove
-        Dim name = cmdUpdateNow.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdUpdateNow.Name)
     End Sub
 
     Private Sub lblUndo_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblUndo.MouseMove
-        Dim name = lblUndo.Name
-        HandleMouseMove(name)
+        HandleMouseMove(lblUndo.Name)
     End Sub
 
     Private Sub cmdUndo_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdUndo.MouseMove
-        Dim name = cmdUndo.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdUndo.Name)
     End Sub
 
     Private Sub cmdFixNow_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdFixNow.MouseMove
-        Dim name = cmdFixNow.Name
-        HandleMouseMove(name)
+        HandleMouseMove(cmdFixNow.Name)
     End Sub
 
     '*************** end of ToolTip Help Code

@@ -52,7 +52,7 @@ Partial Public Class UC1
         ' The old values must be read before the writes below, because the comparison at 111 needs
         ' the value from before this apply. The stored string is converted to Integer, so a stored
         ' value that is not a number goes to the handler.
-        originalHotkey = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyEnabled", CStr(0))
+        originalHotkey = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyEnabled", "0")
         originalHotkeyKeystroke = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyKeystroke", System.Windows.Forms.Keys.F3.ToString)
         ' store the new information in the registry
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyEnabled", CStr(Me.chkEnableHotkey.CheckState))
@@ -165,11 +165,11 @@ Partial Public Class UC1
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSDestinationPath", Me.txtDOSDestinationPath.Text)
         ' DOSManualOption and DOSSelectedOption are always written as opposite values, 1/0 or 0/1.
         If Me.optManualCommand.Checked Then
-            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSManualOption", CStr(1))
-            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSSelectedOption", CStr(0))
+            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSManualOption", "1")
+            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSSelectedOption", "0")
         Else
-            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSManualOption", CStr(0))
-            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSSelectedOption", CStr(1))
+            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSManualOption", "0")
+            Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "DOSSelectedOption", "1")
         End If
 
         ' registry
@@ -220,7 +220,7 @@ Partial Public Class UC1
         Exit Sub
 ErrorHandler:
         ' Settings written before the error stay stored, and m_isDirty is not cleared.
-        Call YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "AttachmentSave.Apply")
+        Call YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "AttachmentSave.Apply")
 
     End Sub
 

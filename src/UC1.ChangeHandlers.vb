@@ -88,7 +88,7 @@ ErrHandler:
         SetDirty()
 
         ' Any state other than Unchecked, including Indeterminate, turns the program options on.
-        If chkExecute.CheckState <> 0 Then
+        If chkExecute.CheckState <> CheckState.Unchecked Then
             cboExecuteOn.Enabled = True
             txtExecuteCommandLine.Enabled = True
             cmdExecuteBrowseForProgram.Enabled = True
@@ -172,7 +172,7 @@ ErrHandler:
     Private Sub chkSendRemoveAttachments_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkSendRemoveAttachments.CheckStateChanged
         SetDirty()
         ' Deleting attachments on send is offered only while removing them is on.
-        If chkSendRemoveAttachments.CheckState <> 0 Then
+        If chkSendRemoveAttachments.CheckState <> CheckState.Unchecked Then
             chkSendDeleteAttachments.Enabled = True
         Else
             chkSendDeleteAttachments.Enabled = False
@@ -248,21 +248,21 @@ ErrHandler:
     Private Sub optFilteringRuleSaveAll_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optFilteringRuleSaveAll.CheckedChanged
         ' if 'save all', clear out all saving options as they will be ignored anyway
         If eventSender.Checked Then
-            chkSaveByFrom.CheckState = False
-            chkSaveByName.CheckState = False
-            chkSaveBySubject.CheckState = False
+            chkSaveByFrom.CheckState = CheckState.Unchecked
+            chkSaveByName.CheckState = CheckState.Unchecked
+            chkSaveBySubject.CheckState = CheckState.Unchecked
         Else
             ' Leaving 'save all' re-enables only the filters that still have text. Checking a box
             ' runs its CheckStateChanged handler, which selects 'save only' and moves focus to
             ' that text box.
             If txtSaveByName.Text <> "" Then
-                chkSaveByName.CheckState = 1
+                chkSaveByName.CheckState = CheckState.Checked
             End If
             If txtSaveBySubject.Text <> "" Then
-                chkSaveBySubject.CheckState = 1
+                chkSaveBySubject.CheckState = CheckState.Checked
             End If
             If txtSaveByFrom.Text <> "" Then
-                chkSaveByFrom.CheckState = 1
+                chkSaveByFrom.CheckState = CheckState.Checked
             End If
         End If
         SetDirty()
@@ -297,14 +297,12 @@ ErrHandler:
     End Sub
 
     Private Sub txtSaveByAttachmentSize_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtSaveByAttachmentSize.Validating
-        ' cancel is a Boolean. The 0 and 1 below convert to False and True under Option Strict
-        ' Off.
         Dim cancel As Boolean = eventArgs.Cancel
         Dim attachValue As Double
 
         'if we are checked, make sure the value entered is a valid
         'filesize
-        cancel = 0
+        cancel = False
 
         ' During initialization, and for a blank or all-space entry, the field always passes.
         If Not m_initializing Then
@@ -317,18 +315,18 @@ ErrHandler:
                     ' rejected and "500" passes.
                     If attachValue > 0 And attachValue < 999999999 Then
                         'let it ride - assume in KB
-                        cancel = 0
+                        cancel = False
                     Else
                         'not a valid size (too small or big)
                         MsgBox(YSUtil_GetHelpForControl(m_langStrings, 266), MsgBoxStyle.OkOnly, "Attachment Save")
                         ' Cancelling keeps focus in the box until a valid size or a blank is
                         ' entered.
-                        cancel = 1
+                        cancel = True
                     End If
                 Else
                     'not numeric, or otherwise an error
                     MsgBox(YSUtil_GetHelpForControl(m_langStrings, 266), MsgBoxStyle.OkOnly, "Attachment Save")
-                    cancel = 1
+                    cancel = True
                 End If
             End If
         End If
@@ -343,7 +341,7 @@ ErrHandler:
             If txtSaveBySubject.Text <> "" Then
                 ' This raises chkSaveBySubject_CheckStateChanged, which focuses this same text
                 ' box, so typing continues in place.
-                chkSaveBySubject.CheckState = 1
+                chkSaveBySubject.CheckState = CheckState.Checked
                 optFilteringRuleSaveOnly.Checked = True
             End If
         End If
@@ -353,7 +351,7 @@ ErrHandler:
     Private Sub txtSaveByName_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSaveByName.TextChanged
         If Not m_initializing Then
             If txtSaveByName.Text <> "" Then
-                chkSaveByName.CheckState = 1
+                chkSaveByName.CheckState = CheckState.Checked
                 optFilteringRuleSaveOnly.Checked = True
             End If
         End If
@@ -363,7 +361,7 @@ ErrHandler:
     Private Sub txtSaveByFrom_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSaveByFrom.TextChanged
         If Not m_initializing Then
             If txtSaveByFrom.Text <> "" Then
-                chkSaveByFrom.CheckState = 1
+                chkSaveByFrom.CheckState = CheckState.Checked
                 optFilteringRuleSaveOnly.Checked = True
             End If
         End If
@@ -375,7 +373,7 @@ ErrHandler:
             ' Unlike the Validating check, this test does not trim, so text of only spaces still
             ' checks the size filter.
             If txtSaveByAttachmentSize.Text <> "" Then
-                chkSaveByAttachmentSize.CheckState = 1
+                chkSaveByAttachmentSize.CheckState = CheckState.Checked
                 optFilteringRuleSaveOnly.Checked = True
             End If
         End If

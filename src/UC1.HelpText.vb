@@ -134,7 +134,7 @@ Partial Public Class UC1
 
 ' The step marker tells which block failed, but not which entry in that block.
 SetupHelpText_Error:
-        YSUtil_MsgBox("Error occurred at line " & lCurrentLine & ".  Reason: " & Err.Description, MsgBoxResult.Ok, "AttachmentSave.LoadHelpText")
+        YSUtil_MsgBox("Error occurred at line " & lCurrentLine & ".  Reason: " & Err.Description, MsgBoxStyle.OkCancel, "AttachmentSave.LoadHelpText")
     End Sub
 
 #Region ""

@@ -240,9 +240,8 @@ Partial Public Class UC1
         ' This runs after the three entries are added. The default 1 selects the second one.
         cboExecuteOn.SelectedIndex = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ExecuteOn", Default:=1))
         txtExecuteCommandLine.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ExecuteCommandLine", Default:="")
-        ' False converts to 0, which is Unchecked, so both Checked and Indeterminate enable the
-        ' command fields.
-        If chkExecute.CheckState <> False Then
+        ' Both Checked and Indeterminate enable the command fields.
+        If chkExecute.CheckState <> CheckState.Unchecked Then
             cboExecuteOn.Enabled = True
             txtExecuteCommandLine.Enabled = True
             cmdExecuteBrowseForProgram.Enabled = True
@@ -276,7 +275,7 @@ Partial Public Class UC1
         chkSendDeleteAttachments.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SendDeleteAttachments", Default:="0"))
         ' Delete is only offered while remove is on. With remove off, a stored delete setting is
         ' shown unchecked and cannot be changed here.
-        If chkSendRemoveAttachments.CheckState <> False Then
+        If chkSendRemoveAttachments.CheckState <> CheckState.Unchecked Then
             chkSendDeleteAttachments.Enabled = True
         Else
             chkSendDeleteAttachments.CheckState = CheckState.Unchecked

@@ -19,12 +19,12 @@ Partial Public Class UC1
     Public Sub Apply() Implements ElnetoInterfaceEngine.IModulePropAPI.Apply
         On Error GoTo ErrorHandler
         Dim Folder As String
-        Dim saveAttachments As String
+        Dim settingValue As String
 
         Dim response As MsgBoxResult
         Dim Temp As String
         ' check error state
-        Dim theHost As ElnetoInterfaceEngine.IEngineAPI
+        Dim theEngine As ElnetoInterfaceEngine.IEngineAPI
 
         Dim originalHotkey As Integer
         Dim originalHotkeyKeystroke As String
@@ -40,34 +40,34 @@ Partial Public Class UC1
         End If
 
         If Me.optFilteringRuleSaveAll.Checked Then
-            saveAttachments = "1"
+            settingValue = "1"
         Else
-            saveAttachments = "0"
+            settingValue = "0"
         End If
 
-        Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "SaveAllAttachments", saveAttachments)
+        Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "SaveAllAttachments", settingValue)
 
         ' Registry - Ctrl-F3 Hotkey
-        theHost = m_host.Engine
-        ' The old values must be read before the writes below, because the comparison at 111 needs
+        theEngine = m_host.Engine
+        ' The old values must be read before the writes below, because the comparison below needs
         ' the value from before this apply. The stored string is converted to Integer, so a stored
         ' value that is not a number goes to the handler.
         originalHotkey = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyEnabled", "0")
         originalHotkeyKeystroke = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyKeystroke", System.Windows.Forms.Keys.F3.ToString)
         ' store the new information in the registry
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyEnabled", CStr(Me.chkEnableHotkey.CheckState))
-        ' The keystroke is stored as display text, the same form as the default read at 103.
+        ' The keystroke is stored as display text, the same form as the default read above.
         newHotkeyKeystroke = CYSUtil.YSUtil_GetHotkeyDisplayText(m_hotkeyKeystroke)
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "HotkeyKeystroke", newHotkeyKeystroke)
         ' do the work for the Control Panel
         ' check the old value against the new value
-        theHost = m_host.Engine
+        theEngine = m_host.Engine
         ' RefreshHotkey is sent when the enabled state differs from the stored one, or when the
         ' keystroke of an enabled hotkey changed. CheckState gives 0, 1 or 2 (indeterminate).
         If (originalHotkey <> Me.chkEnableHotkey.CheckState) Or (Me.chkEnableHotkey.CheckState = CheckState.Checked And originalHotkeyKeystroke <> newHotkeyKeystroke) Then
             ' The previous keystroke is written before the message is sent.
             Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "OldHotkeyKeystroke", originalHotkeyKeystroke)
-            theHost.YSSendMessageToModule("AttachmentSave", "RefreshHotkey")
+            theEngine.YSSendMessageToModule("AttachmentSave", "RefreshHotkey")
         End If
 
         ' Registry - Button
@@ -78,10 +78,10 @@ Partial Public Class UC1
         ' check the old value against the new value
         If (originalEnableButton <> Me.chkEnableButton.CheckState) Then
             ' send messages to the modules
-            theHost.YSSendMessageToModule("AttachmentSave", "RefreshButton")
+            theEngine.YSSendMessageToModule("AttachmentSave", "RefreshButton")
 
         End If
-        theHost = Nothing
+        theEngine = Nothing
 
         ' registry
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "SubjectLineEnabled", CStr(Me.chkSaveBySubject.CheckState))
@@ -145,15 +145,15 @@ Partial Public Class UC1
         ' PEG 541
         If (Me.optPostProcessMarkAsRead.Checked = True) Then
             ' PostProcess codes: 0 mark as read, 2 delete, 1 for any other choice.
-            saveAttachments = "0"
+            settingValue = "0"
         Else
             If (Me.optPostProcessDelete.Checked = True) Then
-                saveAttachments = "2"
+                settingValue = "2"
             Else
-                saveAttachments = "1" ' move email
+                settingValue = "1" ' move email
             End If
         End If
-        Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "PostProcess", saveAttachments)
+        Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "PostProcess", settingValue)
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "ExecuteWanted", CStr(Me.chkExecute.CheckState))
 
         ' SelectedIndex is -1 when nothing is selected, so "-1" can be stored.
@@ -193,15 +193,15 @@ Partial Public Class UC1
         ' registry
         If (Me.optReadWriteStatusReadOnly.Checked = True) Then
             ' ReadWrite codes: 1 read-only, 2 read-write, 0 when neither button is checked.
-            saveAttachments = "1"
+            settingValue = "1"
         Else
             If (Me.optReadWriteStatusReadWrite.Checked = True) Then
-                saveAttachments = "2"
+                settingValue = "2"
             Else
-                saveAttachments = "0"
+                settingValue = "0"
             End If
         End If
-        Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "ReadWrite", saveAttachments)
+        Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "ReadWrite", settingValue)
         ' The link location is stored as its text, not its index.
         Call SaveSetting(YSUtil_GetAppTitle, "AttachmentSave", "LinkLocation", Me.cboLinkLocation.Text)
 

@@ -25,9 +25,6 @@ Partial Public Class UC1
 		Dim sSentFolderId As String
 		Dim sDeletedItemsFolderId As String
 		Dim strTitle As String
-		Dim strOutlookFullPath As String
-		Dim entryID As String
-		Dim storeID As String
 
 		Dim util As New CExtendedMAPIProperties
 
@@ -77,12 +74,9 @@ Partial Public Class UC1
 					strStoreId = kvp.Value.StoreId
 					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderStoreId" & nFolderIndex), strStoreId)
 
-					entryID = strFolderEntryId
-					storeID = strStoreId
-
 					' The folder is resolved only to read its FolderPath; a failure here goes to
 					' ErrHandler, after the earlier keys for this index are already saved.
-					oFolder = GetOutlookFolder(entryID, storeID)
+					oFolder = GetOutlookFolder(strFolderEntryId, strStoreId)
 
 					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderFullPath" & nFolderIndex), oFolder.FolderPath)
 					oFolder = Nothing
@@ -105,8 +99,7 @@ Partial Public Class UC1
 		Exit Sub
 
 ErrHandler:
-		strOutlookFullPath = "Error occurred.  Reason: " & Err.Description
-		Call CYSUtil.YSUtil_MsgBox(strOutlookFullPath, MsgBoxStyle.OkOnly, "AttachmentSave.ChooseSingleFolder")
+		Call CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "AttachmentSave.ChooseSingleFolder")
 		Err.Clear()
 	End Sub
 
@@ -126,8 +119,6 @@ ErrHandler:
 		Dim sSentFolderId As String
 		Dim sDeletedItemsFolderId As String
 		Dim strTitle As String
-		Dim entryID As String
-		Dim storeID As String
 
 		Dim util As New CExtendedMAPIProperties
 
@@ -161,25 +152,22 @@ ErrHandler:
 				strFolderEntryId = kvp.Value.EntryId
 				If strFolderEntryId <> sInboxFolderId And strFolderEntryId <> sSentFolderId And strFolderEntryId <> sDeletedItemsFolderId Then
 					strFolderName = kvp.Value.Name
-					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & CStr(nFolderIndex)), strFolderName)
-					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderEntryId" & CStr(nFolderIndex)), strFolderEntryId)
+					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & nFolderIndex), strFolderName)
+					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderEntryId" & nFolderIndex), strFolderEntryId)
 
 					strStoreId = kvp.Value.StoreId
-					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderStoreId" & CStr(nFolderIndex)), strStoreId)
+					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderStoreId" & nFolderIndex), strStoreId)
 
-					entryID = strFolderEntryId
-					storeID = strStoreId
+					oFolder = GetOutlookFolder(strFolderEntryId, strStoreId)
 
-					oFolder = GetOutlookFolder(entryID, storeID)
-
-					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderFullPath" & CStr(nFolderIndex)), oFolder.FolderPath)
+					SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderFullPath" & nFolderIndex), oFolder.FolderPath)
 					oFolder = Nothing
 
 					lstFolderName.AddItem(strFolderName)
 
 					Call AttachmentSaveShared.AttachmentSaveRoutines.WriteToLog("ChooseFolder", "Storing folder: " & strFolderName)
-				ElseIf GetSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & CStr(nFolderIndex))) <> "" Then
-					DeleteSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & CStr(nFolderIndex)))
+				ElseIf GetSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & nFolderIndex)) <> "" Then
+					DeleteSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", ("FolderName" & nFolderIndex))
 				End If
 				' Advances for skipped default folders too, matching the key layout of
 				' cmdSingleFolder_Click.
@@ -233,7 +221,7 @@ ErrHandler:
 		lParent = GetActiveWindow()
 
 		Dim sCurPath As String
-		sCurPath = CYSUtil.YSUtil_ChooseFolder_Display(lParent, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(137)), True, "")
+		sCurPath = CYSUtil.YSUtil_ChooseFolder_Display(lParent, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 137), True, "")
 
 		' An empty result means the dialog was cancelled; the current save folder is kept.
 		If sCurPath <> "" Then

@@ -28,17 +28,17 @@ Partial Public Class UC1
     Public Sub LoadValues() Implements ElnetoInterfaceEngine.IModulePropAPI.LoadValues
 
         Dim i As Integer
-        Dim Temp As Integer
-        ' Any error skips the rest of the load. Temp records the last marker passed so the message
+        Dim nErrBreak As Integer
+        ' Any error skips the rest of the load. nErrBreak records the last marker passed so the message
         ' can show how far loading got. Settings between two markers share one number.
         On Error GoTo ErrHandler
 
-        Temp = 3
+        nErrBreak = 3
         ' The stored string is parsed to a CheckState: 0 is Unchecked, 1 is Checked, 2 is
         ' Indeterminate. Non-numeric text throws and goes to ErrHandler.
         chkAutomatic.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AutomaticMode", Default:="0"))
 
-        Temp = 4
+        nErrBreak = 4
         lstFolderName.ColumnHeaders = False
         lstFolderName.ExtendRightColumn = True
         lstFolderName.ClearItems()
@@ -74,8 +74,8 @@ Partial Public Class UC1
                         If (FolderPath <> "Not Found") Then 'we have a with this key, if we don't have just update the list
                             Dim blnFolderExist As Boolean = False
                             Dim objAttachmentSave As CAttachmentSave = New CAttachmentSave
-                            Dim apl As Outlook.Application = m_host.OutlookApplication
-                            objAttachmentSave.CheckAndFixFolder(newFolderObj, blnFolderExist, FolderPath, apl)
+                            Dim oOutlook As Outlook.Application = m_host.OutlookApplication
+                            objAttachmentSave.CheckAndFixFolder(newFolderObj, blnFolderExist, FolderPath, oOutlook)
                             If (blnFolderExist = True) Then
                                 ' Only when the folder is reported as existing are the ids now
                                 ' held by newFolderObj written back under the same index i, so the
@@ -94,33 +94,32 @@ Partial Public Class UC1
             End If
         Next i
 
-        Temp = 6
-        ' Despite the variable name, this holds SaveAllAttachments. Only "1" selects save all.
-        ' Anything else selects save only matching.
-        Dim PromptForFolder As String = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SaveAllAttachments", Default:="1")
-        If PromptForFolder = "1" Then
+        nErrBreak = 6
+        ' Only "1" selects save all. Anything else selects save only matching.
+        Dim SaveAllAttachments As String = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SaveAllAttachments", Default:="1")
+        If SaveAllAttachments = "1" Then
             optFilteringRuleSaveAll.Checked = True
         Else
             optFilteringRuleSaveOnly.Checked = True
         End If
 
-        Temp = 8
+        nErrBreak = 8
         chkSaveBySubject.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SubjectLineEnabled", Default:="0"))
         txtSaveBySubject.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SubjectLine", Default:="Save Attachment")
 
-        Temp = 10
+        nErrBreak = 10
         chkSaveByName.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AttachmentNameEnabled", Default:="0"))
         txtSaveByName.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AttachmentName", Default:="")
 
-        Temp = 12
+        nErrBreak = 12
         chkSaveByFrom.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="EmailFromEnabled", Default:="0"))
         txtSaveByFrom.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="EmailFrom", Default:="")
 
-        Temp = 14
+        nErrBreak = 14
         chkSaveByAttachmentSize.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AttachmentSizeEnabled", Default:="0"))
         txtSaveByAttachmentSize.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AttachmentSize", Default:="")
 
-        Temp = 16
+        nErrBreak = 16
         chkSaveByReceivedDate.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ReceivedDateEnabled", Default:="0"))
         If chkSaveByReceivedDate.CheckState = System.Windows.Forms.CheckState.Checked Then
             cboSaveByReceivedDate.Enabled = True
@@ -140,7 +139,7 @@ Partial Public Class UC1
         cboSaveByReceivedDate.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ReceivedDate", Default:="30")
 
         'DE1266 Change default location for where saved attachments are stored.
-        Temp = 18
+        nErrBreak = 18
         'DNE 3088 - do not create the Saved Attachemnts folder in default mailbox - it is not used anymore.
         Dim strDefaultSaveAttachmentLocation As String = YSUtil_GetUserDefaultFolder() + "Saved Attachments" + System.IO.Path.DirectorySeparatorChar
         ' The default is used only when no SavePath is stored. Environment variables are expanded
@@ -149,16 +148,16 @@ Partial Public Class UC1
         txtSaveFolder.Text = YSUtil_ExpandEnvironmentStrings(strSavedAttachmentsLocation)
         'DE1266 End of chnages
 
-        Temp = 20
+        nErrBreak = 20
         chkRemoveAttachment.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="RemoveAttachment", Default:="1"))
 
-        Temp = 22
+        nErrBreak = 22
         chkRetainPaperclip.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="RetainPaperclip", Default:="1"))
 
-        Temp = 24
+        nErrBreak = 24
         chkAddURL.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AddURL", Default:="1"))
 
-        Temp = 26
+        nErrBreak = 26
         ' "0" marks as read and "2" deletes. Any other value, including the default "1", marks as
         ' unread.
         Dim PostProcess As String = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="PostProcess", Default:="1")
@@ -194,34 +193,33 @@ Partial Public Class UC1
         cboEmailFormats2.SelectedIndex = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SaveEmailsAs2", Default:=5))
 
         ' 'DE 3953, save attachment as
-        Temp = 29
+        nErrBreak = 29
         chkSaveAttachmentsWanted.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SaveAttachmentsWanted", Default:="1"))
 
         ' 20150619
-        Temp = 30
+        nErrBreak = 30
         chkImitate.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ImitateOutlookFolders", Default:="1"))
 
         chkIncludeMailboxName.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="IncludeMailboxName", Default:="1"))
 
 
-        Temp = 32
+        nErrBreak = 32
         chkAutomaticRename.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="AutomaticRename", Default:="1"))
 
-        Temp = 33
+        nErrBreak = 33
         chkOverwriteWanted.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="OverwriteWanted", Default:="0"))
 
-        Temp = 34
+        nErrBreak = 34
         chkErrorPrompt.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ErrorPrompt", Default:="1"))
 
-        Temp = 36
+        nErrBreak = 36
         chkPromptToSave.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="OptionalRenameWanted", Default:="1"))
 
-        ' PostProcess is reused here for the ReadWrite key. "1" means read-only, "2" means
-        ' read-write, and any other value means don't change.
-        PostProcess = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ReadWrite", Default:="0")
-        If PostProcess = "1" Then
+        ' "1" means read-only, "2" means read-write, and any other value means don't change.
+        Dim ReadWrite As String = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="ReadWrite", Default:="0")
+        If ReadWrite = "1" Then
             optReadWriteStatusReadOnly.Checked = True
-        ElseIf PostProcess = "2" Then
+        ElseIf ReadWrite = "2" Then
             optReadWriteStatusReadWrite.Checked = True
         Else
             optReadWriteStatusDontChange.Checked = True
@@ -254,21 +252,21 @@ Partial Public Class UC1
         ' DE908 options.
         LoadDOSCommands()
         txtDOSDestinationPath.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="DOSDestinationPath", Default:="")
-        Dim temp01 = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="DOSSelectedOption", Default:="0")
+        Dim DOSSelectedOption = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="DOSSelectedOption", Default:="0")
         ' A non-numeric stored value throws here. Only exactly 1 selects the DOS command option.
-        If (CInt(temp01) = 1) Then
+        If (CInt(DOSSelectedOption) = 1) Then
             optDOSCommand.Checked = True
         Else
             optManualCommand.Checked = True
         End If
 
         ' Hotkey options
-        Temp = 40
+        nErrBreak = 40
         chkEnableHotkey.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="HotkeyEnabled", Default:="0"))
-        lblHotkey.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="HotkeyKeystroke", Default:=114)
+        lblHotkey.Text = GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="HotkeyKeystroke", Default:=Keys.F3)
         m_hotkeyKeystroke = YSUtil_ConvertToHotkey(lblHotkey.Text)
 
-        Temp = 50
+        nErrBreak = 50
         chkEnableButton.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="EnableButton", Default:="1"))
 
         chkSendRemoveAttachments.CheckState = System.Int32.Parse(GetSetting(appname:=YSUtil_GetAppTitle, section:="AttachmentSave", Key:="SendRemoveAttachments", Default:="0"))
@@ -295,7 +293,7 @@ Partial Public Class UC1
         Exit Sub
 
 ErrHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " + Err.Description + "  LastLineNumber: " + Temp.ToString(), MsgBoxStyle.OkOnly, "AttachmentSave.LoadValues")
+        YSUtil_MsgBox("Error occurred.  Reason: " + Err.Description + "  LastLineNumber: " + nErrBreak.ToString(), MsgBoxStyle.OkOnly, "AttachmentSave.LoadValues")
     End Sub
 
     Private Sub LoadDOSCommands()

@@ -68,7 +68,7 @@ ErrHandler:
         SetDirty()
     End Sub
 
-    Private Sub chkOvewriteWanted_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOverwriteWanted.CheckedChanged
+    Private Sub chkOverwriteWanted_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOverwriteWanted.CheckedChanged
         SetDirty()
     End Sub
 
@@ -268,7 +268,7 @@ ErrHandler:
         SetDirty()
     End Sub
 
-    Private Sub optPostProcessMarkASRead_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optPostProcessMarkAsRead.CheckedChanged
+    Private Sub optPostProcessMarkAsRead_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optPostProcessMarkAsRead.CheckedChanged
         SetDirty()
     End Sub
 

@@ -294,10 +294,7 @@ LocalError:
         ByVal eventArgs As System.EventArgs) _
         Handles MyBase.Load
 
-        Dim xx As Object
-
-        xx = Me
-        ElnetoShared.CYSUtil.YSUtil_SetTheme(xx)
+        ElnetoShared.CYSUtil.YSUtil_SetTheme(Me)
 
         ElnetoShared.CYSUtil.YSUtil_LoadLanguageStrings(m_langStrings, "AttachmentSave")
         SetControlsWithLocalStrings()

@@ -99,7 +99,7 @@ LocalError:
     End Sub
 
     Private Sub SaveIt()
-        Dim x As Integer
+        Dim folderIndex As Integer
         Dim folder As ElnetoShared.CFolder
 
         ' The count is written first, then one Name, EntryId and StoreId per folder, keyed 0 to
@@ -110,12 +110,12 @@ LocalError:
         For Each deKVP As KeyValuePair(Of String, ElnetoShared.CFolder) In m_synchronizeFolderList
             folder = deKVP.Value
 
-            SaveSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle(), "AttachmentSave", "UndoFolderName" & CStr(x), folder.Name)
-            SaveSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle(), "AttachmentSave", "UndoFolderEntryId" & CStr(x), folder.EntryId)
-            SaveSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle(), "AttachmentSave", "UndoFolderStoreId" & CStr(x), folder.StoreId)
+            SaveSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle(), "AttachmentSave", "UndoFolderName" & CStr(folderIndex), folder.Name)
+            SaveSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle(), "AttachmentSave", "UndoFolderEntryId" & CStr(folderIndex), folder.EntryId)
+            SaveSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle(), "AttachmentSave", "UndoFolderStoreId" & CStr(folderIndex), folder.StoreId)
 
             folder = Nothing
-            x = x + 1
+            folderIndex = folderIndex + 1
         Next
 
     End Sub
@@ -142,7 +142,7 @@ LocalError:
         Dim folder As Microsoft.Office.Interop.Outlook.MAPIFolder
         Dim items As Microsoft.Office.Interop.Outlook.Items
         Dim olItem As Object
-        Dim numItems As Integer
+        Dim numFolders As Integer
         Dim itemsProcessed As Integer
 
         Dim folderName As String
@@ -159,11 +159,11 @@ LocalError:
         m_keepGoing = True
         lastLineNumber = 6
 
-        numItems = m_synchronizeFolderList.Count
+        numFolders = m_synchronizeFolderList.Count
 
         lastLineNumber = 24
         ' With no folders chosen, show a message and do nothing else.
-        If (numItems = 0) Then
+        If (numFolders = 0) Then
             MsgBox(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 276), , "Attachment Save")
             m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
             Exit Sub

@@ -275,7 +275,7 @@ LocalError:
         lblFolder.Text = ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 237)
         Application.DoEvents()
 
-        MsgBox(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 277), 0, ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 278))
+        MsgBox(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 277), MsgBoxStyle.OkOnly, ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 278))
 
         [nameSpace] = Nothing
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
@@ -470,7 +470,7 @@ LocalError:
                 lineNum = 38
                 ' The saved file is sent to the recycle bin only when the box is checked and the
                 ' path exists.
-                If chkDeleteFile.CheckState <> 0 Then
+                If chkDeleteFile.CheckState <> CheckState.Unchecked Then
                     If System.IO.File.Exists(urlLink) = True Then
                         ElnetoShared.CYSUtil.YSUtil_DeleteToRecycleBin(urlLink)
                     End If

@@ -142,10 +142,10 @@ ErrorHandler:
 
     Private Sub cmdProcessNow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProcessNow.Click
         On Error GoTo ErrorHandler
-        Dim l_m_olNS As Microsoft.Office.Interop.Outlook.NameSpace
-        Dim l_m_olInbox As Microsoft.Office.Interop.Outlook.MAPIFolder
-        Dim l_m_itmItems As Microsoft.Office.Interop.Outlook.Items
-        Dim l_m_obj As Object
+        Dim l_olNS As Microsoft.Office.Interop.Outlook.NameSpace
+        Dim l_olFolder As Microsoft.Office.Interop.Outlook.MAPIFolder
+        Dim l_itmItems As Microsoft.Office.Interop.Outlook.Items
+        Dim l_olItem As Object
         Dim l_intSaveAll As Integer
         Dim l_intPostProcess As Integer
         Dim l_intErrorPrompt As Integer
@@ -194,7 +194,7 @@ ErrorHandler:
         cmdCancel.Enabled = True
         cmdProcessNow.Enabled = False
         cmdOK.Enabled = False
-        l_m_olNS = m_olApp.GetNamespace("MAPI")
+        l_olNS = m_olApp.GetNamespace("MAPI")
         l_intLastLineNo = 6
         ' GetSetting returns a string, and assigning it to an Integer converts it. A stored value
         ' that is not a number raises an error handled by ErrorHandler.
@@ -243,7 +243,7 @@ ErrorHandler:
         End If
 
         l_intLastLineNo = 26
-        l_m_olNS = m_olApp.GetNamespace("MAPI")
+        l_olNS = m_olApp.GetNamespace("MAPI")
 
         For Each folder As CFolder In m_synchronizeFolderList.Values
             l_folderName = folder.Name
@@ -254,15 +254,15 @@ ErrorHandler:
             'after a folder not found error occurs, set err.clear to clear out the error.
             l_intLastLineNo = 28
             On Error Resume Next
-            ' Under On Error Resume Next a failing GetFolderFromID leaves l_m_olInbox unchanged,
+            ' Under On Error Resume Next a failing GetFolderFromID leaves l_olFolder unchanged,
             ' so the Is Nothing test relies on it being Nothing when each pass starts. The reset
             ' at the end of each processed folder provides that.
-            l_m_olInbox = l_m_olNS.GetFolderFromID(l_folderEntryId)
-            If l_m_olInbox Is Nothing Then 'Couldnt get it, try the store ID
+            l_olFolder = l_olNS.GetFolderFromID(l_folderEntryId)
+            If l_olFolder Is Nothing Then 'Couldnt get it, try the store ID
                 If l_folderStoreId <> "" Then
-                    l_m_olInbox = l_m_olNS.GetFolderFromID(l_folderEntryId, l_folderStoreId)
+                    l_olFolder = l_olNS.GetFolderFromID(l_folderEntryId, l_folderStoreId)
                 End If
-                If l_m_olInbox Is Nothing Then
+                If l_olFolder Is Nothing Then
                     'it is too common to display a msgbox for unattended processing
                     WriteToLog("ProcessNow", "Could not find folder " & l_folderName & ".  Skipping it...")
                 End If
@@ -273,11 +273,11 @@ ErrorHandler:
 
             On Error GoTo ErrorHandler
             l_intLastLineNo = 30
-            If Not l_m_olInbox Is Nothing Then
+            If Not l_olFolder Is Nothing Then
                 If l_intImitateOutlookFolders Then
                     Dim subFolderPathCount As Integer
                     l_intLastLineNo = 322
-                    l_strFolderPath = l_m_olInbox.FolderPath
+                    l_strFolderPath = l_olFolder.FolderPath
 
                     l_intLastLineNo = 324
                     If l_strFolderPath <> "" Then
@@ -299,7 +299,7 @@ ErrorHandler:
                         l_strRootSavePath = l_strSavePath & l_strFolderPath & "\"
                     Else
                         l_intLastLineNo = 326
-                        Dim email As String = l_m_olInbox.Name
+                        Dim email As String = l_olFolder.Name
                         ' With no FolderPath, the folder's display name becomes the directory
                         ' without passing through MakeValidPath.
                         l_strRootSavePath = l_strSavePath & email & "\"
@@ -329,7 +329,7 @@ ErrorHandler:
                 End If
 
                 l_intLastLineNo = 34
-                l_m_itmItems = l_m_olInbox.Items
+                l_itmItems = l_olFolder.Items
 
                 l_intLastLineNo = 35
                 ProgressBar1.Minimum = 1
@@ -338,38 +338,38 @@ ErrorHandler:
                 ' Value starts at 1 and counts items, so Maximum follows the item count, with 2 as
                 ' the floor for folders holding 0 or 1 items. A Value beyond Maximum raises an
                 ' error, which ends the run through ErrorHandler.
-                If l_m_itmItems.Count <= 1 Then
+                If l_itmItems.Count <= 1 Then
                     ProgressBar1.Maximum = 2
                 Else
-                    ProgressBar1.Maximum = l_m_itmItems.Count
+                    ProgressBar1.Maximum = l_itmItems.Count
                 End If
 
                 Dim l_loopCount As Integer = 1
-                lblFolder.Text = l_m_olInbox.Name
+                lblFolder.Text = l_olFolder.Name
                 System.Windows.Forms.Application.DoEvents()
                 l_bProcessingSentItems = False
                 ' Only a folder whose display name is exactly "Sent Items" is treated as sent
                 ' mail.
-                If l_m_olInbox.Name = "Sent Items" Then
+                If l_olFolder.Name = "Sent Items" Then
                     l_bProcessingSentItems = True
                 End If
-                WriteToLog("ProcessNow", "Folder Name: " & l_m_olInbox.Name)
+                WriteToLog("ProcessNow", "Folder Name: " & l_olFolder.Name)
                 WriteToLog("ProcessNow", "Processing Sent Items: " & l_bProcessingSentItems)
                 l_intLastLineNo = 37
                 ' Walks the items from last to first; the loop ends when GetPrevious returns
                 ' Nothing.
-                l_m_obj = l_m_itmItems.GetLast()
+                l_olItem = l_itmItems.GetLast()
 
                 Dim iLastAttachedCount As Integer
                 l_intLastLineNo = 38
-                Do While Not l_m_obj Is Nothing
+                Do While Not l_olItem Is Nothing
                     l_intLastLineNo = 39
                     ProgressBar1.Value = l_loopCount
                     l_intLastLineNo = 40
                     ' StorageItem entries are passed over but still advance the progress count.
-                    If OutlookTypeName(l_m_obj) <> "StorageItem" Then
+                    If OutlookTypeName(l_olItem) <> "StorageItem" Then
                         'Call the function that checks for attachments and saves them.
-                        iLastAttachedCount = CheckForAttachments(l_m_obj, l_intSaveAll, l_intPostProcess, l_intErrorPrompt, l_intAddURL, l_intRemoveAttachment, l_intReadWriteChange _
+                        iLastAttachedCount = CheckForAttachments(l_olItem, l_intSaveAll, l_intPostProcess, l_intErrorPrompt, l_intAddURL, l_intRemoveAttachment, l_intReadWriteChange _
                              , l_strRootSavePath, l_bProcessingSentItems)
                         ' In trial mode only messages for which CheckForAttachments returns 1
                         ' count toward the limit. m_demoCount is a field, so the count carries
@@ -389,9 +389,9 @@ ErrorHandler:
                     'Just to give the user a break have the program do other events while reading the email.
                     System.Windows.Forms.Application.DoEvents()
 
-                    l_m_obj = Nothing
+                    l_olItem = Nothing
                     l_intLastLineNo = 42
-                    l_m_obj = l_m_itmItems.GetPrevious()
+                    l_olItem = l_itmItems.GetPrevious()
                     l_intLastLineNo = 44
                     ' Exit For inside this Do loop also leaves the enclosing For Each. A cancel
                     ' therefore takes effect after the current item, skips the per-folder cleanup
@@ -403,8 +403,8 @@ ErrorHandler:
                 Loop
 
                 l_intLastLineNo = 46
-                l_m_itmItems = Nothing
-                l_m_olInbox = Nothing
+                l_itmItems = Nothing
+                l_olFolder = Nothing
             End If
 
             If Not m_keepGoing Then Exit For
@@ -422,9 +422,9 @@ labelExit:
         cmdCancel.Enabled = False
         cmdProcessNow.Enabled = True
         cmdOK.Enabled = True
-        l_m_olNS = Nothing
-        l_m_obj = Nothing
-        l_m_itmItems = Nothing
+        l_olNS = Nothing
+        l_olItem = Nothing
+        l_itmItems = Nothing
 
         Exit Sub
 ErrorHandler:

@@ -275,7 +275,7 @@ ErrorHandler:
             l_intLastLineNo = 30
             If Not l_olFolder Is Nothing Then
                 If l_intImitateOutlookFolders Then
-                    Dim subFolderPathCount As Integer
+                    Dim subFolderPathStart As Integer
                     l_intLastLineNo = 322
                     l_strFolderPath = l_olFolder.FolderPath
 
@@ -286,9 +286,9 @@ ErrorHandler:
                             ' separator at or after index 3 is at index 5, leaving
                             ' "\Inbox\Projects". With no later separator the path is kept whole.
                             If l_strFolderPath.StartsWith("\\") Then
-                                subFolderPathCount = l_strFolderPath.IndexOf("\"c, 3)
-                                If subFolderPathCount <> -1 Then
-                                    l_strFolderPath = l_strFolderPath.Substring(subFolderPathCount)
+                                subFolderPathStart = l_strFolderPath.IndexOf("\"c, 3)
+                                If subFolderPathStart <> -1 Then
+                                    l_strFolderPath = l_strFolderPath.Substring(subFolderPathStart)
                                 End If
                             End If
                         End If
@@ -305,15 +305,15 @@ ErrorHandler:
                         l_strRootSavePath = l_strSavePath & email & "\"
                     End If
 
-                    Dim includeMailBoxNameInValidPath As Boolean = False
+                    Dim isUncPath As Boolean = False
                     ' The Replace below collapses every "\\", which would turn a UNC save path
                     ' such as "\\server\share\\Inbox\" into "\server\share\Inbox\". One backslash
                     ' is put back in front to restore "\\server\share\Inbox\".
                     If l_strRootSavePath.StartsWith("\\") Then
-                        includeMailBoxNameInValidPath = True
+                        isUncPath = True
                     End If
                     l_strRootSavePath = l_strRootSavePath.Replace("\\", "\")
-                    If includeMailBoxNameInValidPath Then
+                    If isUncPath Then
                         l_strRootSavePath = "\" & l_strRootSavePath
                     End If
 

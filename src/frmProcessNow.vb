@@ -299,10 +299,9 @@ ErrorHandler:
                         l_strRootSavePath = l_strSavePath & l_strFolderPath & "\"
                     Else
                         l_intLastLineNo = 326
-                        Dim email As String = l_olFolder.Name
                         ' With no FolderPath, the folder's display name becomes the directory
                         ' without passing through MakeValidPath.
-                        l_strRootSavePath = l_strSavePath & email & "\"
+                        l_strRootSavePath = l_strSavePath & l_olFolder.Name & "\"
                     End If
 
                     Dim isUncPath As Boolean = False

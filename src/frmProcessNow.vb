@@ -437,32 +437,32 @@ ErrorHandler:
     ' change strings to be allowable as directory
     Private Function MakeValidPath(ByRef newDir As String, Optional ByRef replacementChar As String = "-") As String
         On Error Resume Next
-        Dim treg As String
-        Dim tchar As Char
+        Dim invalidChars As String
+        Dim invalidChar As Char
         Dim i As Integer
         Dim includeColon As Boolean
-        Dim tempStr As String
+        Dim validDir As String
 
-        tempStr = newDir
+        validDir = newDir
         includeColon = False
         If Mid(newDir, 2, 1) = ":" Then includeColon = True
-        treg = "#/:*?<>|" & Chr(34) 'Chr(34) is a double-quote character
-        For i = 1 To Len(treg)
-            tempStr = Replace(tempStr, Mid(treg, i, 1), replacementChar)
+        invalidChars = "#/:*?<>|" & Chr(34) 'Chr(34) is a double-quote character
+        For i = 1 To Len(invalidChars)
+            validDir = Replace(validDir, Mid(invalidChars, i, 1), replacementChar)
         Next i
 
-        For Each tchar In Path.GetInvalidPathChars()
-            tempStr = Replace(tempStr, tchar, replacementChar)
+        For Each invalidChar In Path.GetInvalidPathChars()
+            validDir = Replace(validDir, invalidChar, replacementChar)
         Next
         ' Pairs of backslashes collapse to one, so a leading "\\" from a mailbox FolderPath
         ' becomes "\".
-        tempStr = tempStr.Replace("\\", "\")
+        validDir = validDir.Replace("\\", "\")
 
         If includeColon = True Then
-            Mid(tempStr, 2, 1) = ":"
+            Mid(validDir, 2, 1) = ":"
         End If
 
-        Return tempStr
+        Return validDir
 
     End Function
 

@@ -32,7 +32,7 @@ Friend Class frmFixNow
     Private Sub cmdExecute_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExecute.Click
         On Error GoTo ErrorHandler
         Dim nMsg As String
-        Dim Tmp As Integer
+        Dim lastLineNumber As Integer
         Dim ctr, nCount As Integer
         Dim vResult As Object
         Dim FolderId As String
@@ -46,30 +46,30 @@ Friend Class frmFixNow
         ' Busy is matched by the Ready messages on the normal end and in ErrorHandler.
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Busy")
 
-        ' Tmp is a step marker shown as "Last line number" in the error message.
-        Tmp = 2
+        ' lastLineNumber is a step marker shown as "Last line number" in the error message.
+        lastLineNumber = 2
         If m_olApp Is Nothing Then
-            Tmp = 3
+            lastLineNumber = 3
             m_olApp = New Outlook.Application
         End If
 
         Dim mapi As Outlook.NameSpace
 
-        Tmp = 4
+        lastLineNumber = 4
         mapi = m_olApp.GetNamespace("MAPI")
 
-        Tmp = 6
+        lastLineNumber = 6
         ' A stored count that is not numeric makes CInt raise, which goes to ErrorHandler.
         nCount = CInt(GetSetting(YSUtil_GetAppTitle(), "AttachmentSave", "FolderCount", "0"))
 
-        Tmp = 24
+        lastLineNumber = 24
         If nCount = 0 Then
             MsgBox(YSUtil_GetHelpForControl(m_langStrings, 276), , "Attachment Save")
             m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
             Exit Sub
         End If
 
-        Tmp = 26
+        lastLineNumber = 26
         nUCount = 0
         ' The settings keys are numbered from 0 to FolderCount - 1.
         For ctr = 0 To nCount - 1
@@ -82,7 +82,7 @@ Friend Class frmFixNow
                 If FolderId = "Uninitialized" Then
                     olFolder = mapi.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
                 Else
-                    Tmp = 28
+                    lastLineNumber = 28
                     ' A missing or unreachable folder is logged and skipped rather than ending the
                     ' whole run.
                     On Error Resume Next
@@ -100,7 +100,7 @@ Friend Class frmFixNow
                     Err.Clear()
                     On Error GoTo ErrorHandler
                 End If
-                Tmp = 30
+                lastLineNumber = 30
                 If (Not olFolder Is Nothing) Then
                     lblFolder.Text = olFolder.Name
                     lblFolder.Refresh()
@@ -124,7 +124,7 @@ Friend Class frmFixNow
         Exit Sub
 ErrorHandler:
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
-        strMsg = "Error occurred.  Last line number: " & CStr(Tmp) & "; Reason: " & Err.Description
+        strMsg = "Error occurred.  Last line number: " & CStr(lastLineNumber) & "; Reason: " & Err.Description
         YSUtil_MsgBox(strMsg, 0, "")
     End Sub
 
@@ -136,45 +136,45 @@ ErrorHandler:
         Dim ctr As Integer
         Dim nUCount As Integer
         Dim bEmailUpdated As Boolean
-        Dim Tmp As Integer
+        Dim lastLineNumber As Integer
         Dim strMsg As String
 
-        Tmp = 2
+        lastLineNumber = 2
         olItems = olFolder.Items
-        Tmp = 4
+        lastLineNumber = 4
         If olItems.Count > 0 Then
-            Tmp = 5
+            lastLineNumber = 5
             ' With one item the range becomes 1..2 instead of 1..1, and value 1 still fits in it.
             If olItems.Count = 1 Then
                 ProgressBar1.Maximum = 2
             Else
                 ProgressBar1.Maximum = olItems.Count
             End If
-            Tmp = 6
+            lastLineNumber = 6
             ' Outlook Items are indexed from 1, so the bar's range starts at 1 to match ctr.
             ProgressBar1.Minimum = 1
-            Tmp = 8
+            lastLineNumber = 8
             nUCount = 0
             For ctr = 1 To olItems.Count
                 ' This lets the form repaint the label and progress bar while the loop runs on the
                 ' UI thread.
                 System.Windows.Forms.Application.DoEvents()
-                Tmp = 10
+                lastLineNumber = 10
                 ProgressBar1.Value = ctr
-                Tmp = 12
+                lastLineNumber = 12
                 olItem = olItems(ctr)
-                Tmp = 14
+                lastLineNumber = 14
                 If CYSUtil.OutlookTypeName(olItem) = "MailItem" Or CYSUtil.OutlookTypeName(olItem) = "PostItem" Then
-                    Tmp = 16
+                    lastLineNumber = 16
                     ' A new late-bound wrapper is made for each item. The body is read and written
                     ' and the item saved through it, and creation fails into the handler if the
                     ' class is not registered.
                     olEmail = CreateObject("SSOutlook.SSSafeMailItem")
-                    Tmp = 18
+                    lastLineNumber = 18
                     olEmail.Item = olItem
-                    Tmp = 20
+                    lastLineNumber = 20
                     bEmailUpdated = UpdateEmailBody(olEmail)
-                    Tmp = 22
+                    lastLineNumber = 22
                     If bEmailUpdated = True Then
                         olEmail.Save()
                         nUCount += 1
@@ -184,7 +184,7 @@ ErrorHandler:
                 End If
                 olItem = Nothing
             Next ctr
-            Tmp = 58
+            lastLineNumber = 58
             ProgressBar1.Value = ProgressBar1.Minimum
         End If
         olItems = Nothing
@@ -196,7 +196,7 @@ ErrorHandler:
 ErrorHandler:
         Execute = nUCount
         strMsg = "An error occurred processing an item." & vbCrLf &
-            "Last Line Number: " & CStr(Tmp) & vbCrLf &
+            "Last Line Number: " & CStr(lastLineNumber) & vbCrLf &
             "Reason: " & Err.Description
         YSUtil_MsgBox(strMsg, 0, "Fix URL Utility")
 
@@ -246,13 +246,13 @@ ErrorHandler:
         Dim FileExtCh As String
         Dim ofl As Boolean
         Dim strMsg As String
-        Dim Tmp As Integer
+        Dim lastLineNumber As Integer
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         UpdateEmailBody = False
 
-        Tmp = 2
+        lastLineNumber = 2
         Attachments = email.Attachments
         If Attachments.Count = 1 Then
             attachment = Attachments.Item(1)
@@ -270,13 +270,13 @@ ErrorHandler:
 
                 ' HTML and any other format are left unchanged, and the function returns False.
                 If sEditorFormat = "TEXT" Or sEditorFormat = "RTF" Then
-                    Tmp = 30
+                    lastLineNumber = 30
                     If sEditorFormat = "TEXT" Then
                         strBody = email.body
                     Else
                         strBody = email.RTFBody
                     End If
-                    Tmp = 32
+                    lastLineNumber = 32
                     ofl = True
                     startPos = 1
                     Do While ofl = True
@@ -315,7 +315,7 @@ ErrorHandler:
                                     ' Only this occurrence is wrapped; a copy already in brackets
                                     ' stays as it is.
                                     strBody = Strings.Left(strBody, POSbs - 1) & ReplaceWith & Mid(strBody, POSe + 1)
-                                    Tmp = 34
+                                    lastLineNumber = 34
                                     If sEditorFormat = "TEXT" Then
                                         email.body = strBody
                                     Else
@@ -349,7 +349,7 @@ ErrorHandler:
         End If
         Attachments = Nothing
 
-        Tmp = 40
+        lastLineNumber = 40
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Exit Function
@@ -357,7 +357,7 @@ ErrorHandler:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         strMsg = "An error occurred updating URL" & vbCrLf &
             "with subject '" & email.Subject & "'." & vbCrLf &
-            "LastLineNumber: " & Tmp & vbCrLf &
+            "LastLineNumber: " & lastLineNumber & vbCrLf &
             "Reason: " & Err.Description & vbCrLf &
             "Continuing..."
         YSUtil_MsgBox(strMsg, 0, "Fix URL Utility")

@@ -233,18 +233,18 @@ ErrorHandler:
         Dim attachment As Object
         Dim FileName As String
         Dim strBody As String
-        Dim POSs As Integer
-        Dim POSbs As Integer
+        Dim foundPos As Integer
+        Dim linkStart As Integer
         Dim EditorFormat As CEditorFormat
         Dim sEditorFormat As String
         Dim FileExt As String
-        Dim POSe As Integer
+        Dim linkEnd As Integer
         Dim SearchFor As String
         Dim ReplaceWith As String
         Dim startPos As Integer
-        Dim tempStart As String
+        Dim charBefore As String
         Dim FileExtCh As String
-        Dim ofl As Boolean
+        Dim bKeepSearching As Boolean
         Dim strMsg As String
         Dim lastLineNumber As Integer
 
@@ -277,34 +277,34 @@ ErrorHandler:
                         strBody = email.RTFBody
                     End If
                     lastLineNumber = 32
-                    ofl = True
+                    bKeepSearching = True
                     startPos = 1
-                    Do While ofl = True
-                        POSs = InStr(startPos, strBody, "file:///", CompareMethod.Text)
+                    Do While bKeepSearching = True
+                        foundPos = InStr(startPos, strBody, "file:///", CompareMethod.Text)
                         WriteToLog("FixURLUtility", "Searching for URL starting indicator at " & CStr(startPos))
                         ' Moving the start only one character on is enough. After a wrap, the same
                         ' link sits one character further right with "<" before it, so the next
                         ' pass finds it and leaves it.
-                        startPos = POSs + 1
-                        If POSs <> 0 Then
-                            WriteToLog("FixURLUtility", "Found URL starting indicator at " & CStr(POSs))
+                        startPos = foundPos + 1
+                        If foundPos <> 0 Then
+                            WriteToLog("FixURLUtility", "Found URL starting indicator at " & CStr(foundPos))
                             ' The position guard keeps Mid from getting a start of 0 when the link
                             ' opens the body.
-                            If POSs > 1 Then tempStart = Mid(strBody, POSs - 1, 1) Else tempStart = ""
-                            If tempStart = "<" Then
-                                WriteToLog("FixURLUtility", "Found " & tempStart & " character, rest of URL ok")
+                            If foundPos > 1 Then charBefore = Mid(strBody, foundPos - 1, 1) Else charBefore = ""
+                            If charBefore = "<" Then
+                                WriteToLog("FixURLUtility", "Found " & charBefore & " character, rest of URL ok")
                             Else
                                 WriteToLog("FixURLUtility", "Failed to find starting bracket")
-                                POSbs = POSs
-                                ' POSs now marks the first "." after the link start, not the link
+                                linkStart = foundPos
+                                ' foundPos now marks the first "." after the link start, not the link
                                 ' start. FileExt is the four characters after that dot.
-                                POSs = InStr(POSs, strBody, ".")
-                                FileExt = Mid(strBody, POSs + 1, 4)
+                                foundPos = InStr(foundPos, strBody, ".")
+                                FileExt = Mid(strBody, foundPos + 1, 4)
                                 WriteToLog("FixURLUtility", "FileExt: " & FileExt)
                                 FileExtCh = Strings.Right(FileExt, 1)
                                 If FileExtCh = " " Or FileExtCh = vbCr Or FileExtCh = vbLf Or FileExtCh = "\" Then
-                                    POSe = POSs + 3
-                                    SearchFor = Mid(strBody, POSbs, POSe - POSbs + 1)
+                                    linkEnd = foundPos + 3
+                                    SearchFor = Mid(strBody, linkStart, linkEnd - linkStart + 1)
                                     ReplaceWith = "<" & SearchFor & ">"
                                     If sEditorFormat = "RTF" Then
                                         WriteToLog("FixURLUtility", "ReplaceWith (before): " & ReplaceWith)
@@ -314,7 +314,7 @@ ErrorHandler:
                                     WriteToLog("FixURLUtility", "ReplaceWith: " & ReplaceWith)
                                     ' Only this occurrence is wrapped; a copy already in brackets
                                     ' stays as it is.
-                                    strBody = Strings.Left(strBody, POSbs - 1) & ReplaceWith & Mid(strBody, POSe + 1)
+                                    strBody = Strings.Left(strBody, linkStart - 1) & ReplaceWith & Mid(strBody, linkEnd + 1)
                                     lastLineNumber = 34
                                     If sEditorFormat = "TEXT" Then
                                         email.body = strBody
@@ -337,7 +337,7 @@ ErrorHandler:
                             End If
                         Else
                             WriteToLog("FixURLUtility", "Did not find URL starting indicator")
-                            ofl = False
+                            bKeepSearching = False
                         End If
                     Loop
 

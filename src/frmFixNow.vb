@@ -208,14 +208,11 @@ ErrorHandler:
     End Sub
 
     Private Sub frmFixNow_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim objForm As Object
-
         ' If no application was passed in before Load, a new Outlook application is created.
         If m_olApp Is Nothing Then
             m_olApp = New Outlook.Application
         End If
-        objForm = Me
-        YSUtil_SetTheme(objForm)
+        YSUtil_SetTheme(Me)
 
         YSUtil_LoadLanguageStrings(m_langStrings, "AttachmentSave")
         SetControlsWithLocalStrings()

@@ -50,7 +50,7 @@ Friend Class frmRenameOptions
         SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", "AutomaticRenameDateTimeFormat", dateFormat)
 
         ' 10-29-2012 - Added this control to the file properties array
-        SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", "AutomaticRenameKeywords", CStr(txtTemplateFileName.Text))
+        SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", "AutomaticRenameKeywords", txtTemplateFileName.Text)
         ' The check state is stored as its number, 0, 1 or 2. Load converts it back with CInt, so
         ' the stored value must stay numeric.
         SaveSetting(CYSUtil.YSUtil_GetAppTitle, "AttachmentSave", "RenameEmailWanted", CStr(chkAutomaticRenameEmailAlso.CheckState))
@@ -71,7 +71,7 @@ Friend Class frmRenameOptions
 
 	Private Sub frmRenameOptions_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Set the theme for this form
-        Call YSUtil_SetTheme(CType(Me, Object))
+        Call YSUtil_SetTheme(Me)
 
         Dim dateFormat As String
         Dim timeFormat As String
@@ -112,7 +112,7 @@ Friend Class frmRenameOptions
         ' When the stored value is not 0, setting CheckState raises CheckStateChanged, which calls
         ' SetDirty during load.
         chkAutomaticRenameEmailAlso.CheckState = CInt(GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "RenameEmailWanted", "0"))
-        Call CYSUtil.YSUtil_CenterForm(CType(Me, Form))
+        Call CYSUtil.YSUtil_CenterForm(Me)
 
         ' Runs last, so localized text replaces both the designer text and the example text.
         ' LangStrings must be set before the form loads.

@@ -73,9 +73,6 @@ Friend Class frmRenameOptions
         ' Set the theme for this form
         Call YSUtil_SetTheme(Me)
 
-        Dim dateFormat As String
-        Dim timeFormat As String
-
         cboDateFormat.Items.Add("M/d/yy")
         cboDateFormat.Items.Add("d/M/yy")
         cboDateFormat.Items.Add("MM/dd/yy")
@@ -89,10 +86,9 @@ Friend Class frmRenameOptions
         cboDateFormat.Items.Add("MM/dd/yyyy")
         cboDateFormat.Items.Add("dd/MM/yyyy")
 
-        dateFormat = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", m_prefDateFormat, "MM/dd/yyyy")
         ' Assigned through Text rather than SelectedItem, so a saved format that is not in the
         ' list is still shown.
-        cboDateFormat.Text = dateFormat
+        cboDateFormat.Text = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", m_prefDateFormat, "MM/dd/yyyy")
 
         cboTimeFormat.Items.Add("h:mm:ss tt")
         cboTimeFormat.Items.Add("hh:mm:ss tt")
@@ -103,8 +99,7 @@ Friend Class frmRenameOptions
         cboTimeFormat.Items.Add("H:mm")
         cboTimeFormat.Items.Add("HH:mm")
 
-        timeFormat = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", m_prefTimeFormat, "h:mm tt")
-        cboTimeFormat.Text = timeFormat
+        cboTimeFormat.Text = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", m_prefTimeFormat, "h:mm tt")
 
         ' 10-29-2012 - Added this control to the file properties array
         txtTemplateFileName.Text = GetSetting(YSUtil_GetAppTitle, "AttachmentSave", "AutomaticRenameKeywords", "<attachment name>")

@@ -74,10 +74,10 @@ Friend Class frmUpdateNow
 
 
         Dim items As Outlook.Items
-        Dim itemCount As Integer
+        Dim itemIndex As Integer
         Dim processedCount As Integer
         Dim lResult As Boolean
-        Dim olSafePostItem As Object
+        Dim olSafeMailItem As Object
         Dim olSafeContactItem As Object
         Dim olSafeApptItem As Object
         Dim olSafeTaskItem As Object
@@ -98,36 +98,36 @@ Friend Class frmUpdateNow
                 lastLineNumber = 8
                 processedCount = 0
 
-                For itemCount = 1 To items.Count
+                For itemIndex = 1 To items.Count
 
                     ' Lets a Cancel click be processed during the loop. The flag is checked only
                     ' after the current item is finished.
                     Application.DoEvents()
 
                     lastLineNumber = 10
-                    Me.ProgressBar1.Value = itemCount
+                    Me.ProgressBar1.Value = itemIndex
 
                     lastLineNumber = 12
-                    anItem = items.Item(itemCount)
+                    anItem = items.Item(itemIndex)
 
                     lastLineNumber = 14
                     ' Only mail and post items go through the format-aware update. The other types
                     ' have only their plain Body replaced.
                     If (CYSUtil.OutlookTypeName(anItem) = "MailItem") Or (CYSUtil.OutlookTypeName(anItem) = "PostItem") Then
                         lastLineNumber = 16
-                        olSafePostItem = CreateObject("SSOutlook.SSSafeMailItem")
+                        olSafeMailItem = CreateObject("SSOutlook.SSSafeMailItem")
                         lastLineNumber = 18
-                        olSafePostItem.Item = anItem
+                        olSafeMailItem.Item = anItem
                         lastLineNumber = 20
-                        lResult = UpdateEmailBody(olSafePostItem, txtSearchFor.Text, txtReplaceWith.Text)
+                        lResult = UpdateEmailBody(olSafeMailItem, txtSearchFor.Text, txtReplaceWith.Text)
                         lastLineNumber = 22
                         ' The count is of items saved, which includes items where nothing matched.
                         If (lResult) Then
-                            olSafePostItem.Save()
+                            olSafeMailItem.Save()
                             processedCount = processedCount + 1
                         End If
 
-                        olSafePostItem = Nothing
+                        olSafeMailItem = Nothing
 
                     Else
 

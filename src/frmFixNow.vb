@@ -125,7 +125,7 @@ Friend Class frmFixNow
 ErrorHandler:
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
         strMsg = "Error occurred.  Last line number: " & CStr(lastLineNumber) & "; Reason: " & Err.Description
-        YSUtil_MsgBox(strMsg, 0, "")
+        YSUtil_MsgBox(strMsg, MsgBoxStyle.OkOnly, "")
     End Sub
 
     Private Function Execute(ByRef olFolder As Outlook.MAPIFolder) As Integer
@@ -198,7 +198,7 @@ ErrorHandler:
         strMsg = "An error occurred processing an item." & vbCrLf &
             "Last Line Number: " & CStr(lastLineNumber) & vbCrLf &
             "Reason: " & Err.Description
-        YSUtil_MsgBox(strMsg, 0, "Fix URL Utility")
+        YSUtil_MsgBox(strMsg, MsgBoxStyle.OkOnly, "Fix URL Utility")
 
     End Function
 
@@ -357,7 +357,7 @@ ErrorHandler:
             "LastLineNumber: " & lastLineNumber & vbCrLf &
             "Reason: " & Err.Description & vbCrLf &
             "Continuing..."
-        YSUtil_MsgBox(strMsg, 0, "Fix URL Utility")
+        YSUtil_MsgBox(strMsg, MsgBoxStyle.OkOnly, "Fix URL Utility")
 
     End Function
 

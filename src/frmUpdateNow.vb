@@ -209,7 +209,7 @@ Friend Class frmUpdateNow
 ' Reached only for errors outside the update functions. Any remaining items are skipped.
 ErrSection:
         m_engine.YSSendMessageToModule("EngineQueue", "AttachmentSave; Status:Ready")
-        CYSUtil.YSUtil_MsgBox("An error occurred updating an item." & vbNewLine & "LastLineNumber: " & CStr(lastLineNumber) & vbNewLine & "Reason: " & Err.Description(), 0, "Outlook Update Utility")
+        CYSUtil.YSUtil_MsgBox("An error occurred updating an item." & vbNewLine & "LastLineNumber: " & CStr(lastLineNumber) & vbNewLine & "Reason: " & Err.Description(), MsgBoxStyle.OkOnly, "Outlook Update Utility")
 
     End Sub
 
@@ -319,7 +319,7 @@ ErrSection:
 
         Cursor.Current = Cursors.Default
         ' Reports the failing item and returns False, so the caller does not save or count it.
-        CYSUtil.YSUtil_MsgBox("An error occurred updating an email item received " & email.ReceivedDate & vbNewLine & "with subject '" & email.Subject & "'." & vbNewLine & "LastLineNumber: " & lLastLineNumber & vbNewLine & "Reason: " & Err.Description() & vbNewLine & "Continuing...", 0, "Outlook Update Utility")
+        CYSUtil.YSUtil_MsgBox("An error occurred updating an email item received " & email.ReceivedDate & vbNewLine & "with subject '" & email.Subject & "'." & vbNewLine & "LastLineNumber: " & lLastLineNumber & vbNewLine & "Reason: " & Err.Description() & vbNewLine & "Continuing...", MsgBoxStyle.OkOnly, "Outlook Update Utility")
 
         Return retval
 
@@ -346,7 +346,7 @@ ErrSection:
 ErrSection:
 
         Cursor.Current = Cursors.Default
-        CYSUtil.YSUtil_MsgBox("An error occurred updating an item.  Reason: " & Err.Description() & "  Continuing...", 0, "Outlook Update Utility")
+        CYSUtil.YSUtil_MsgBox("An error occurred updating an item.  Reason: " & Err.Description() & "  Continuing...", MsgBoxStyle.OkOnly, "Outlook Update Utility")
 
         Return retval
 

@@ -375,6 +375,7 @@ ErrHandler:
             If txtSaveByAttachmentSize.Text <> "" Then
                 chkSaveByAttachmentSize.CheckState = CheckState.Checked
                 optFilteringRuleSaveOnly.Checked = True
+                txtSaveByAttachmentSize.Focus()
             End If
         End If
         SetDirty()

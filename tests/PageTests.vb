@@ -118,6 +118,10 @@ Public Class PageTests
             C(Of RadioButton)(page, "optFilteringRuleSaveAll").Checked = True
             C(Of TextBox)(page, "txtSaveByFrom").Text = "b"
             Assert.True(C(Of TextBox)(page, "txtSaveByFrom").Focused)
+            Check(C(Of CheckBox)(page, "chkSaveByAttachmentSize"), True)
+            C(Of RadioButton)(page, "optFilteringRuleSaveAll").Checked = True
+            C(Of TextBox)(page, "txtSaveByAttachmentSize").Text = "50"
+            Assert.True(C(Of TextBox)(page, "txtSaveByAttachmentSize").Focused)
 
             Check(C(Of CheckBox)(page, "chkExecute"), True)
             Assert.True(C(Of ComboBox)(page, "cboExecuteOn").Enabled And C(Of TextBox)(page, "txtExecuteCommandLine").Enabled And C(Of Button)(page, "cmdExecuteBrowseForProgram").Enabled)
